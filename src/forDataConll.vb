@@ -190,9 +190,9 @@ Public Class forDataConll
         Dim cThrowPath As String = za_DataConll(nIndex, 1)
         ' The shared connection is closed first when it points at this folder, so its files are
         ' not held open during deletion.
-        If dllEvrerel_cj.modGlobal.shaDataConllPath = cThrowPath AndAlso Not dllEvrerel_cj.modGlobal.zo_JLConnObj Is Nothing Then
-            dllEvrerel_cj.modGlobal.zo_JLConnObj.Close()
-            dllEvrerel_cj.modGlobal.zo_JLConnObj = Nothing
+        If dllLihe_cj.modGlobal.shaDataConllPath = cThrowPath AndAlso Not dllLihe_cj.modGlobal.zo_JLConnObj Is Nothing Then
+            dllLihe_cj.modGlobal.zo_JLConnObj.Close()
+            dllLihe_cj.modGlobal.zo_JLConnObj = Nothing
         End If
 
         If iForm.zn_Index = 1 Then
@@ -248,7 +248,7 @@ Public Class forDataConll
             claPubuni2.PutPassWord(cNewPassw, path)
             Me.z_checkEnabled(cNewPassw)
             ' The in-memory password changes only when this is the data set currently in use.
-            If dllEvrerel_cj.modGlobal.shaDataConllPath = path Then
+            If dllLihe_cj.modGlobal.shaDataConllPath = path Then
                 claPubuni2.PassWord = cNewPassw
             End If
         End If

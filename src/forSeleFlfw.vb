@@ -1,5 +1,5 @@
 Imports dllLihe_cj
-Imports dllCommon_cj.claPubuni2
+Imports VelnoNia.claPubuni2
 Imports dllCommon_cj
 
 Public Class forSeleFlfw

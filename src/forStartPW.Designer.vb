@@ -21,11 +21,11 @@ Partial Class forStartPW
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
-        Me.CjLabel1 = New dllEvrerel_cj.cjLabel
-        Me.CjLabel3 = New dllEvrerel_cj.cjLabel
-        Me.texMm = New dllEvrerel_cj.cjTextBox
-        Me.combSjj = New dllEvrerel_cj.cjComboBox
-        Me.butSjjSet = New dllEvrerel_cj.cjButton
+        Me.CjLabel1 = New dllLihe_cj.cjLabel
+        Me.CjLabel3 = New dllLihe_cj.cjLabel
+        Me.texMm = New dllLihe_cj.cjTextBox
+        Me.combSjj = New dllLihe_cj.cjComboBox
+        Me.butSjjSet = New dllLihe_cj.cjButton
         CType(Me.ErrorProvider1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -122,9 +122,9 @@ Partial Class forStartPW
 
     End Sub
     Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
-    Friend WithEvents CjLabel1 As dllEvrerel_cj.cjLabel
-    Friend WithEvents texMm As dllEvrerel_cj.cjTextBox
-    Friend WithEvents CjLabel3 As dllEvrerel_cj.cjLabel
-    Friend WithEvents combSjj As dllEvrerel_cj.cjComboBox
-    Friend WithEvents butSjjSet As dllEvrerel_cj.cjButton
+    Friend WithEvents CjLabel1 As dllLihe_cj.cjLabel
+    Friend WithEvents texMm As dllLihe_cj.cjTextBox
+    Friend WithEvents CjLabel3 As dllLihe_cj.cjLabel
+    Friend WithEvents combSjj As dllLihe_cj.cjComboBox
+    Friend WithEvents butSjjSet As dllLihe_cj.cjButton
 End Class

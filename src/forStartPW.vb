@@ -146,7 +146,7 @@ Public Class forStartPW
         myFor00.ShowDialog()
         Call modDataConll.FromDataConllFile(zn_DataConllChoice, 0, Me.za_DataConll)
         Dim myText As Integer = myFor00.combSjj.SelectedIndex
-        If myFor00.za_DataConll(myText, 1) <> dllEvrerel_cj.modGlobal.shaDataConllPath Then
+        If myFor00.za_DataConll(myText, 1) <> dllLihe_cj.modGlobal.shaDataConllPath Then
             Call modDataConll.CurrDataConllSet(myText, myFor00.za_DataConll)
         End If
 
