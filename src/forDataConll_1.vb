@@ -53,7 +53,7 @@ Public Class forDataConll_1
             cProgramfiles = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ProgramFiles)
             ' Case-insensitive prefix test on the trimmed text, so the Program Files folder
             ' itself, any subfolder and any differently cased spelling are all refused.
-            If cPath.StartsWith(cProgramfiles, StringComparison.CurrentCultureIgnoreCase) Then
+            If cProgramfiles <> "" AndAlso cPath.StartsWith(cProgramfiles, StringComparison.CurrentCultureIgnoreCase) Then
                 MessageBox.Show("不能以系统默认的安装程序路径或其子目录作为‘数据集路径’！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If

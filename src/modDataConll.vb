@@ -144,7 +144,7 @@ Module modDataConll
             nDataConllChoice = 0
             nCurrDataConll = 0
             ' Keeps the default data folder out of Program Files.
-            If cInstallPath.StartsWith(cProgPath, StringComparison.CurrentCultureIgnoreCase) Then
+            If cProgPath <> "" AndAlso cInstallPath.StartsWith(cProgPath, StringComparison.CurrentCultureIgnoreCase) Then
                 cPath = "C:\Lihe_c\DataGroup1"
             Else
                 cPath = cInstallPath & "\DataGroup1"
