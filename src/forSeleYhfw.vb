@@ -82,8 +82,8 @@ Public Class forSeleYhfw
         Me.zo_YhmcView2 = New DataView(forXxkAccessQx.zo_YhTable, vFilter, vSort, DataViewRowState.CurrentRows)
 
         Me.DataGridView2.AutoGenerateColumns = False
+        Me.DataGridView2.Columns("YhName").DataPropertyName = "YhName"
         Me.DataGridView2.DataSource = Me.zo_YhmcView2
-        Me.DataGridView2.Columns("Yhname").DataPropertyName = "YhName"
     End Sub
 
     Private Sub FreshGridView3(ByVal cYhfw_m As String)
@@ -110,9 +110,9 @@ Public Class forSeleYhfw
         Me.DataGridView3.DataBindings.Clear()
 
         Me.DataGridView3.AutoGenerateColumns = False
-        Me.DataGridView3.DataSource = Me.zo_YhmcTable3
         ' This must match the DataTable column name, or the grid shows empty cells.
         Me.DataGridView3.Columns("YhName_3").DataPropertyName = "YhName_3"
+        Me.DataGridView3.DataSource = Me.zo_YhmcTable3
 
     End Sub
 

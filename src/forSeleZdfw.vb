@@ -69,9 +69,9 @@ Public Class forSeleZdfw
     Private Sub FreshGridView()
         ' Without this the grid would also add columns for sx_zd and sx_sx.
         Me.DataGridView1.AutoGenerateColumns = False   '2008-01-12加
-        Me.DataGridView1.DataSource = zo_Wj1bView
         Me.DataGridView1.Columns("sx_yh").DataPropertyName = "sx_yh"
         Me.DataGridView1.Columns("sx_mc").DataPropertyName = "sx_mc"
+        Me.DataGridView1.DataSource = zo_Wj1bView
     End Sub
 
 End Class

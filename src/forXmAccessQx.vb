@@ -190,9 +190,9 @@ Public Class forXmAccessQx
 
     Private Sub z_FreshGridView()
         DataGridView1.AutoGenerateColumns = False
-        DataGridView1.DataSource = zo_XmqxView
 
         DataGridView1.Columns("Bxm").DataPropertyName = "Bxm"
+        DataGridView1.DataSource = zo_XmqxView
 
         ' Only these two combos are data-bound, by text, to the display columns. The other combos
         ' write their row fields in their own SelectedIndexChanged handlers.

@@ -98,9 +98,9 @@ Partial Public Class forXxkAccessQx
                  zo_Wj8View.Count.ToString + "个信息库）"
         End If
         DataGridView1.AutoGenerateColumns = False
-        DataGridView1.DataSource = zo_YhzView
         DataGridView1.Columns.Item("GroupName").DataPropertyName = "GroupName"
         DataGridView1.Columns.Item("GroupNote").DataPropertyName = "GroupNote"
+        DataGridView1.DataSource = zo_YhzView
 
         texYhzId.DataBindings.Add("text", zo_YhzView, "Groupid")
         Pan1texYhzmc.DataBindings.Add("text", zo_YhzView, "GroupName")
@@ -620,9 +620,9 @@ Partial Public Class forXxkAccessQx
 
 
         DataGridView2.AutoGenerateColumns = False
-        DataGridView2.DataSource = zo_YhTbView
-        DataGridView2.Columns.Item("Yhname").DataPropertyName = "YhName"
+        DataGridView2.Columns.Item("YhName").DataPropertyName = "YhName"
         DataGridView2.Columns.Item("MmNote").DataPropertyName = "MmNote"
+        DataGridView2.DataSource = zo_YhTbView
 
         Pan2texYhmc.DataBindings.Add("text", zo_YhTbView, "YhName")
         Pan2texXxkMm.DataBindings.Add("text", zo_YhTbView, "AccessMm")

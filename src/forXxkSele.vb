@@ -95,8 +95,8 @@ Public Class forXxkSele
             AddHandler .PositionChanged, AddressOf BindingManagerBase_PositionChanged
             ' Must be set before DataSource so that only the designer's xxkmc column is shown.
             DataGridView1.AutoGenerateColumns = False
-            DataGridView1.DataSource = shaWJ8_v
             DataGridView1.Columns(0).DataPropertyName = "xxkmc"
+            DataGridView1.DataSource = shaWJ8_v
 
             '为信息库浏览器控件绑定数据源
             Pan1FolderBrowser1.texDirectory.DataBindings.Add("text", shaWJ8_v, "xxklj")

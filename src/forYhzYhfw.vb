@@ -39,9 +39,9 @@ Public Class forYhzYhfw
         DataGridView2.DataSource = Nothing
         DataGridView2.DataBindings.Clear()
         DataGridView2.AutoGenerateColumns = False
-        DataGridView2.DataSource = zo_YhmcTable2
         DataGridView2.Columns.Item("YhName_2").DataPropertyName = "YhName"
         DataGridView2.Columns.Item("Yhzmc_2").DataPropertyName = "GroupName"
+        DataGridView2.DataSource = zo_YhmcTable2
 
     End Sub
 
@@ -62,8 +62,8 @@ Public Class forYhzYhfw
         DataGridView3.DataSource = Nothing
         DataGridView3.DataBindings.Clear()
         DataGridView3.AutoGenerateColumns = False
-        DataGridView3.DataSource = zo_YhmcTable3
         DataGridView3.Columns.Item("YhName_3").DataPropertyName = "YhName"
+        DataGridView3.DataSource = zo_YhmcTable3
 
     End Sub
 
