@@ -129,7 +129,7 @@ Partial Public Class forXxkAccessQx
         but1Save.Enabled = OnOff
         but1Cancel.Enabled = OnOff
 
-        If Me.BindingContext.Item(zo_YhTbView).Position < 0 Then
+        If Me.BindingContext.Item(zo_YhzView).Position < 0 Then
             but1Delete.Enabled = False
             but1Edit.Enabled = False
             but1Bhyh.Enabled = False
@@ -452,7 +452,7 @@ Partial Public Class forXxkAccessQx
     End Sub
 
     Private Sub but1XmSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles but1XmSet.Click
-        If Me.BindingContext(zo_YhTbView).Position < 0 Then
+        If Me.BindingContext(zo_YhzView).Position < 0 Then
             MessageBox.Show("没有选中当前记录！", "提示")
             Exit Sub
         End If
