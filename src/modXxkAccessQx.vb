@@ -94,9 +94,10 @@ Public Class modXxkAccessQx
         If odtb.Rows.Count = 1 Then
             Dim cYhName_Delate As String
             Dim cYhName As String = odtb.Rows(0)("YhName").ToString.Trim
-            ' "...YhName='abc'" gives "abc'", then "abc", and the name is compared ignoring case.
-            ' With several unrestricted users, any delete passes.
+            ' "...YhName='abc'" and "...YhName='abc' AND UniqueKey='k'" give "abc'", then "abc", and
+            ' the name is compared ignoring case. With several unrestricted users, any delete passes.
             cYhName_Delate = cCommand1.Substring(cTitle.Length)
+            If cYhName_Delate.Contains("' AND ") Then cYhName_Delate = cYhName_Delate.Substring(0, cYhName_Delate.IndexOf("' AND ") + 1)
             If cYhName_Delate.Substring(cYhName_Delate.Length - 1) = "'" Then
                 Dim cYhName_Delate_End As String = cYhName_Delate.Substring(0, cYhName_Delate.Length - 1)
                 If cYhName.ToUpper = cYhName_Delate_End.ToUpper Then Return False
