@@ -50,13 +50,13 @@ Friend Module modTestData
         Return cFile
     End Function
 
-    ''' <summary>A data set whose wj8 lists aRows ("xxkmc|xxklj|Yhname|AccessMm|DaType_n|zdbf|bfklj"),
+    ''' <summary>A data set whose wj8 lists aRows ("xxkmc|xxklj|Yhname|AccessMm|DaType_n|zdbf|bfklj|xxksx"),
     ''' made current, and its wj8 view as the program reads it.</summary>
     Friend Function Wj8View(ByVal ParamArray aRows() As String) As DataView
         Dim cFolder As String = NewFolder()
         IO.File.Copy(IO.Path.Combine(modGlobal.shaDefaultPath, "model_sql2km", "_modDataGroup", "JL.sdf"), IO.Path.Combine(cFolder, "JL.sdf"))
         For i As Integer = 0 To aRows.Length - 1
-            Dim a() As String = (aRows(i) & "||||2|0|").Split("|"c)
+            Dim a() As String = (aRows(i) & "|||||||").Split("|"c)
             Using oConn As New SqliteConnection("Data Source=" & IO.Path.Combine(cFolder, "JL.sdf")), oCmd As SqliteCommand = oConn.CreateCommand()
                 oConn.Open()
                 oCmd.CommandText = "Insert Into wj8 Values (@bh, @mc, @lj, @bf, @yh, @mm, @lx, @sx, @bf_n)"
@@ -68,7 +68,7 @@ Friend Module modTestData
                 oCmd.Parameters.AddWithValue("@lx", CInt(If(a(4) = "", "2", a(4))))
                 oCmd.Parameters.AddWithValue("@bf_n", CInt(If(a(5) = "", "0", a(5))))
                 oCmd.Parameters.AddWithValue("@bf", a(6))
-                oCmd.Parameters.AddWithValue("@sx", (aRows.Length - i) * 10)
+                oCmd.Parameters.AddWithValue("@sx", CInt(If(a(7) = "", CStr((i + 1) * 10), a(7))))
                 oCmd.ExecuteNonQuery()
             End Using
         Next
@@ -76,6 +76,26 @@ Friend Module modTestData
         modGlobal.zo_JLConnObj = Nothing
         modGlobal.shaDataConllPath = cFolder
         Return claDatumBusi.GetJlView("wj8", "")
+    End Function
+
+    ''' <summary>The wj8 view of information databases in aFolders, signed in as admin.</summary>
+    Friend Function XxkView(ByVal ParamArray aFolders() As String) As DataView
+        Return Wj8View(aFolders.Select(Function(c, i) "库" & (i + 1) & "|" & c & "|admin|pw1").ToArray())
+    End Function
+
+    ''' <summary>The rows of cSql on the database file cFile, one text a row, fields joined by "|".</summary>
+    Friend Function Rows(ByVal cFile As String, ByVal cSql As String) As String()
+        Dim aRet As New List(Of String)
+        Using oConn As New SqliteConnection("Data Source=" & cFile), oCmd As SqliteCommand = oConn.CreateCommand()
+            oConn.Open()
+            oCmd.CommandText = cSql
+            Using oReader As SqliteDataReader = oCmd.ExecuteReader()
+                While oReader.Read()
+                    aRet.Add(String.Join("|", Enumerable.Range(0, oReader.FieldCount).Select(Function(i) Convert.ToString(oReader.GetValue(i)))))
+                End While
+            End Using
+        End Using
+        Return aRet.ToArray()
     End Function
 
     ''' <summary>The data access for one information database, as forXxkSele makes it.</summary>
