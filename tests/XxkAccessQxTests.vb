@@ -87,6 +87,7 @@ Public Class XxkAccessQxTests
             oForm.Pan2comGroup.SelectedIndex = 1
             Click(oForm, "but2Save")
             Assert.Contains("li|p'w|G1|新" & vbCrLf & "用户|1|0", Users())
+            Assert.Equal({"admin", "zhang", "li"}, CType(oForm.DataGridView2.DataSource, DataView).Cast(Of DataRowView)().Select(Function(r) CStr(r("YhName"))).ToArray())
 
             SelectUser(oForm, "li")
             Click(oForm, "but2Edit")
@@ -114,7 +115,6 @@ Public Class XxkAccessQxTests
                     Click(oForm, "but2Delete")
                     Click(oForm, "but2Edit")
                     Type(oForm.Pan2texXxkMm, "密码")
-                    oForm.ValidateChildren()
                 End Sub,
                 Answer(DialogResult.OK), Answer(DialogResult.OK), Answer(DialogResult.OK), Answer(DialogResult.OK))
             Assert.Equal({"当前用户是唯一的具有‘管理员’权限的用户，因此不能设置为‘禁用’！", "删除当前行的记录？",

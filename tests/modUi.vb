@@ -29,12 +29,13 @@ Friend Module modUi
         CType(oForm.Controls.Find(cName, True)(0), Button).PerformClick()
     End Sub
 
-    ''' <summary>Types cText into oBox and leaves it, so that its bindings write the value.</summary>
+    ''' <summary>Types cText into oBox and leaves it for the next control, so that its bindings
+    ''' write the value.</summary>
     Friend Sub Type(ByVal oBox As Control, ByVal cText As String)
+        oBox.Focus()
         oBox.Text = cText
-        For Each oBinding As Binding In oBox.DataBindings
-            oBinding.WriteValue()
-        Next
+        Assert.True(oBox.FindForm().SelectNextControl(oBox, True, True, True, True))
+        Application.DoEvents()
     End Sub
 
     ''' <summary>Shows oForm without a modal loop and lets it load.</summary>
