@@ -36,8 +36,8 @@ Friend Module modTestData
     Friend Function MakeXxk(ByVal cFolder As String) As String
         Dim cFile As String = IO.Path.Combine(cFolder, "Zalvofen_wj.sdf")
         RunSql(cFile,
-            "Create Table YhzCode (GroupId nvarchar(50), GroupName nvarchar(50), GroupNote ntext)",
-            "Create Table YhCode (YhName nvarchar(50), AccessMm nvarchar(50), GroupId nvarchar(50), UniqueKey nvarchar(50), MmNote ntext, Yhcan_i int, IsForbid_i int)",
+            "Create Table YhzCode (GroupId nvarchar(50), GroupName nvarchar(50), GroupNote ntext Default '')",
+            "Create Table YhCode (YhName nvarchar(50), AccessMm nvarchar(50), GroupId nvarchar(50), UniqueKey nvarchar(50), MmNote ntext Default '', Yhcan_i int, IsForbid_i int)",
             "Create Table YhzFwqx (bmc nvarchar(10), GroupId nvarchar(50), UniqueKey nvarchar(50), XmQx_i int, WjdjAllow_i int, Yhfw_i int, Yhfw_m ntext, Zdfw_i int, Zdfw_m ntext, Fjgl_i int, Flfw_i int, Flfw_m ntext, Wjnr_i int)",
             "Create Table wj5 (bmc nvarchar(10), bxm nvarchar(50), xmsx int, bylms int, bzx int)",
             "Create Table wj1b (bmc nvarchar(10), sx_yh bit, sx_mc nvarchar(50), sx_zd nvarchar(50), sx_sx int)",
