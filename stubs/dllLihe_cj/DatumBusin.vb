@@ -21,19 +21,14 @@ Namespace DatumBusin
             If enDetail = Enums.DatumOperDetail.GetAccessQx_n Then oFail = CInt(Enums.XxkAccessQx.ErrAccess)
             If zc_UrlFile <> "" Then Return z_WebCall(oFail, "DatumDealOper", Mima, cConnPara, cSql, CInt(enDetail))
             Try
-                Using oConn As SqliteConnection = z_OpenUser(Mima, cConnPara)
-                    Select Case enDetail
-                        Case Enums.DatumOperDetail.GetAccessQx_n
-                            Return CInt(DatumDea_.z_GroupIdToXxkQx(z_UserGroup(oConn, Mima)))
-                        Case Enums.DatumOperDetail.GetExeScalar
-                            Using oCmd As SqliteCommand = z_Command(oConn, cSql, Nothing)
-                                Return oCmd.ExecuteScalar()
-                            End Using
-                        Case Else
-                            Using oCmd As SqliteCommand = z_Command(oConn, cSql, Nothing)
-                                Return oCmd.ExecuteNonQuery()
-                            End Using
-                    End Select
+                If enDetail = Enums.DatumOperDetail.GetAccessQx_n Then
+                    Using oConn As SqliteConnection = z_Open(cConnPara)
+                        Return CInt(DatumDea_.z_GroupIdToXxkQx(z_UserGroup(oConn, Mima)))
+                    End Using
+                End If
+                Using oConn As SqliteConnection = z_OpenUser(Mima, cConnPara), oCmd As SqliteCommand = z_Command(oConn, cSql, Nothing)
+                    If enDetail = Enums.DatumOperDetail.GetExeScalar Then Return oCmd.ExecuteScalar()
+                    Return oCmd.ExecuteNonQuery()
                 End Using
             Catch ex As Exception
                 Return oFail
