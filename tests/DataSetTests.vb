@@ -15,6 +15,15 @@ Public Class DataSetTests
         Return cFolder
     End Function
 
+    ''' <summary>Answers the data set dialog (forDataConll_1) with a name and a folder.</summary>
+    Private Function NameAndFolder(ByVal cName As String, ByVal cFolder As String) As Action(Of Form)
+        Return Sub(f)
+                   CType(f, forDataConll_1).CjTextBox1.Text = cName
+                   CType(f, forDataConll_1).CjFolderBrowser1.texDirectory.Text = cFolder
+                   Click(f, "butConfirm")
+               End Sub
+    End Function
+
     Private Function IniLines() As String()
         Return IO.File.ReadAllLines(zc_Ini)
     End Function
@@ -88,17 +97,9 @@ Public Class DataSetTests
         Dim cC As String = IO.Path.Combine(NewFolder(), "丙")
         Using oForm As forDataConll = Shown(New forDataConll({{"甲", cA}, {"乙", cB}}, 0, 1))
             Run(Sub() Click(oForm, "butEdit"),
-                Sub(f)
-                    CType(f, forDataConll_1).CjTextBox1.Text = "乙二"
-                    CType(f, forDataConll_1).CjFolderBrowser1.texDirectory.Text = cD
-                    Click(f, "butConfirm")
-                End Sub)
+                NameAndFolder("乙二", cD))
             Run(Sub() Click(oForm, "butCreate"),
-                Sub(f)
-                    CType(f, forDataConll_1).CjTextBox1.Text = "丙"
-                    CType(f, forDataConll_1).CjFolderBrowser1.texDirectory.Text = cC
-                    Click(f, "butConfirm")
-                End Sub)
+                NameAndFolder("丙", cC))
             Assert.Equal({"甲", "乙二", "丙"}, oForm.combSjj.Items.Cast(Of String)().ToArray())
             Assert.Equal(2, oForm.combSjj.SelectedIndex)
             Run(Sub() Click(oForm, "butDelete"), Sub(f) Click(f, "butConfirm"))

@@ -68,6 +68,10 @@ Public Class XxkAccessQxTests
             Assert.Equal({"G1|编辑组|编辑", "Unlimited|管理员组|"}, Groups())
         End Using
     End Sub
+    Private Function Rights() As String()
+        Return Rows(zc_File, "Select bmc, GroupId, XmQx_i, WjdjAllow_i, Yhfw_i, Yhfw_m, Zdfw_i, Zdfw_m, Fjgl_i, Flfw_i, Flfw_m, Wjnr_i From YhzFwqx")
+    End Function
+
     Private Function Users() As String()
         Return Rows(zc_File, "Select YhName, AccessMm, GroupId, MmNote, Yhcan_i, IsForbid_i From YhCode Order By YhName")
     End Function
@@ -219,7 +223,7 @@ Public Class XxkAccessQxTests
                     oTree.Nodes("FL02").Checked = True
                     Click(f, "butConfirm")
                 End Sub)
-            Assert.Equal({"101|G1|3|0|2|zhang|1|Je|0|1|0101" & vbCrLf & "02|0"}, Rows(zc_File, "Select bmc, GroupId, XmQx_i, WjdjAllow_i, Yhfw_i, Yhfw_m, Zdfw_i, Zdfw_m, Fjgl_i, Flfw_i, Flfw_m, Wjnr_i From YhzFwqx"))
+            Assert.Equal({"101|G1|3|0|2|zhang|1|Je|0|1|0101" & vbCrLf & "02|0"}, Rights())
 
             Run(Sub() Click(oForm, "but1XmSet"),
                 Sub(f)
@@ -230,7 +234,7 @@ Public Class XxkAccessQxTests
                     oXm.comZdfw_i.SelectedIndex = 0
                     Click(oXm, "butOk")
                 End Sub)
-            Assert.Equal({"101|G1|2|0|2|zhang|0|Je|0|1|0101" & vbCrLf & "02|0"}, Rows(zc_File, "Select bmc, GroupId, XmQx_i, WjdjAllow_i, Yhfw_i, Yhfw_m, Zdfw_i, Zdfw_m, Fjgl_i, Flfw_i, Flfw_m, Wjnr_i From YhzFwqx"))
+            Assert.Equal({"101|G1|2|0|2|zhang|0|Je|0|1|0101" & vbCrLf & "02|0"}, Rights())
         End Using
     End Sub
 
