@@ -44,6 +44,17 @@ Public Class DatumServiceTests
     End Sub
 
     <Fact>
+    Public Sub AnEditedGroupOfAWebDatabaseIsUpdatedAndNotAddedAgain()
+        Using oForm As forXxkAccessQx = Shown(New forXxkAccessQx(Wj8View("基库|http://127.0.0.1/datum|admin|pw1")))
+            oForm.BindingContext(forXxkAccessQx.zo_YhzView).Position = 1
+            Click(oForm, "but1Edit")
+            Type(oForm.Pan1ediNote, "改过")
+            Click(oForm, "but1Save")
+        End Using
+        Assert.Equal({"G1|编辑组|改过", "Unlimited|管理员组|"}, Rows(IO.Path.Combine(zc_Data, "Zalvofen_wj.sdf"), "Select GroupId, GroupName, GroupNote From YhzCode Order By GroupId"))
+    End Sub
+
+    <Fact>
     Public Sub ValuesAndErrorsCrossTheServiceUnchanged()
         Dim oBus As claDatumBus2 = claDatumBusi.CreaDatumBus2(Wj8View("基库|http://127.0.0.1/datum|admin|pw1")(0))
         Dim cNote As String = " it's ""?""" & vbCrLf & "二行 "

@@ -178,6 +178,8 @@ Namespace DatumBusin
                     Using oReader As New IO.StringReader(oElem.Value)
                         oTable.ReadXml(oReader)
                     End Using
+                    ' Rows read come back Unchanged, as a local read gives them (Mono leaves them Added).
+                    oTable.AcceptChanges()
                     Return oTable
                 Case "System.DBNull"
                     Return DBNull.Value
