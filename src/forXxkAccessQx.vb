@@ -109,6 +109,7 @@ Partial Public Class forXxkAccessQx
         Call z_XmSetVisible1()
     End Sub
     Private Sub z_EditMode1(ByVal OnOff As Boolean)
+        texYhzId.ReadOnly = True
         DataGridView1.Enabled = Not OnOff
         Pan1texYhzmc.ReadOnly = Not OnOff
         Pan1ediNote.ReadOnly = Not OnOff
@@ -448,6 +449,8 @@ Partial Public Class forXxkAccessQx
             Dim YhzRow As DataRow = oYhzRowV2.Row
             YhzRow.RejectChanges()
         End If
+        ' Mono leaves the typed text in the bound boxes, so they read the row again.
+        CType(Me.BindingContext(zo_YhzView), CurrencyManager).Refresh()
         Call z_EditMode1(False)
     End Sub
 
@@ -817,6 +820,8 @@ Partial Public Class forXxkAccessQx
         Else
 
             Me.BindingContext(zo_YhTbView).RemoveAt(Me.BindingContext(zo_YhTbView).Position)
+            ' Mono raises no PositionChanged when the last row goes, so the combos show the new row here.
+            Call BindingManagerBase2_PositionChanged(Nothing, EventArgs.Empty)
 
             Dim aCommand1(0) As String
             aCommand1(0) = "Delete From YhCode Where YhName='" + z_SqlStr(cYhMc) + "' AND UniqueKey='" _
@@ -1029,6 +1034,8 @@ Partial Public Class forXxkAccessQx
             Dim oYhRowV As DataRowView = Me.BindingContext(zo_YhTbView).Current
             oYhRowV.Row.RejectChanges()
         End If
+        ' Mono leaves the typed text in the bound boxes, so they read the row again.
+        CType(Me.BindingContext(zo_YhTbView), CurrencyManager).Refresh()
         Call z_EditMode2(False)
     End Sub
 

@@ -47,6 +47,38 @@ Public Class XxkAccessQxTests
     End Sub
 
     <Fact>
+    Public Sub ACancelledEditFollowedByAPlainSaveKeepsTheOldValues()
+        Using oForm As forXxkAccessQx = Shown(New forXxkAccessQx(XxkView(zc_Folder)))
+            SelectGroup(oForm, "编辑组")
+            Click(oForm, "but1Edit")
+            Type(oForm.Pan1texYhzmc, "别名")
+            Click(oForm, "but1Cancel")
+            Click(oForm, "but1Edit")
+            ClickFocused(oForm.but1Save)
+            SelectUser(oForm, "zhang")
+            Click(oForm, "but2Edit")
+            Type(oForm.Pan2texXxkMm, "pw9")
+            Click(oForm, "but2Cancel")
+            Click(oForm, "but2Edit")
+            oForm.Pan2texXxkMm.Focus()
+            ClickFocused(oForm.but2Save)
+        End Using
+        Assert.Equal({"G1|编辑组|编辑", "Unlimited|管理员组|"}, Groups())
+        Assert.Equal({"admin|pw1|Unlimited||1|0", "zhang|pw2|G1||1|0"}, Users())
+    End Sub
+
+    <Fact>
+    Public Sub TheGroupIdIsReadOnlyOnceAnAddedGroupIsSaved()
+        Using oForm As forXxkAccessQx = Shown(New forXxkAccessQx(XxkView(zc_Folder)))
+            Click(oForm, "but1Add")
+            Assert.False(oForm.texYhzId.ReadOnly)
+            Type(oForm.Pan1texYhzmc, "一组")
+            Click(oForm, "but1Save")
+            Assert.True(oForm.texYhzId.ReadOnly)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AnEmptyOrRepeatedGroupNameAndTheBuiltInOrUsedGroupsAreRefused()
         Using oForm As forXxkAccessQx = Shown(New forXxkAccessQx(XxkView(zc_Folder)))
             Dim aMess As List(Of String) = Run(
@@ -104,6 +136,18 @@ Public Class XxkAccessQxTests
             Run(Sub() Click(oForm, "but2Delete"), Answer(DialogResult.OK))
             Assert.Equal({"admin|pw1|Unlimited||1|0", "zhang|pw2|G1||1|0"}, Users())
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub AfterTheLastUserIsDeletedAPlainSaveKeepsTheNowCurrentUser()
+        RunSql(zc_File, "Insert Into YhCode Values ('sun', 'p5', 'Unlimited', '_K5', '', 0, 1)")
+        Using oForm As forXxkAccessQx = Shown(New forXxkAccessQx(XxkView(zc_Folder)))
+            SelectUser(oForm, "sun")
+            Run(Sub() Click(oForm, "but2Delete"), Answer(DialogResult.OK))
+            Click(oForm, "but2Edit")
+            Click(oForm, "but2Save")
+        End Using
+        Assert.Equal({"admin|pw1|Unlimited||1|0", "zhang|pw2|G1||1|0"}, Users())
     End Sub
 
     <Fact>

@@ -29,6 +29,14 @@ Friend Module modUi
         CType(oForm.Controls.Find(cName, True)(0), Button).PerformClick()
     End Sub
 
+    ''' <summary>Clicks oButton as a mouse does: the focus moves to it first, so that the box
+    ''' left writes its value.</summary>
+    Friend Sub ClickFocused(ByVal oButton As Button)
+        oButton.Focus()
+        Application.DoEvents()
+        oButton.PerformClick()
+    End Sub
+
     ''' <summary>Types cText into oBox and leaves it for the next control, so that its bindings
     ''' write the value.</summary>
     Friend Sub Type(ByVal oBox As Control, ByVal cText As String)
