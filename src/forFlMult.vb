@@ -35,8 +35,12 @@ Public Class forFlMult
              "提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ' DialogResult is set to No before closing, so the caller can tell an empty category
             ' tree apart from a plain cancel.
-            Me.DialogResult = Windows.Forms.DialogResult.No
-            Me.Close()
+            ' Mono closes (so disposes) a modal dialog as soon as its DialogResult is set; in Shown that
+            ' is before ShowDialog's loop starts, which then fails with the caller's: both wait for it.
+            Me.BeginInvoke(New MethodInvoker(Sub()
+                                                 Me.DialogResult = Windows.Forms.DialogResult.No
+                                                 Me.Close()
+                                             End Sub))
         Else
             ' Clears any selection the tree may have set while loading, so no node starts
             ' selected.

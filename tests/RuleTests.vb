@@ -24,15 +24,21 @@ Public Class RuleTests
     <Fact>
     Public Sub AnEmptyCategoryListIsToldAndClosesTheDialog()
         Dim oView As DataView = XxkBus(zc_Folder).GetXxkView("Select * From wj2 Where bmc='102'", "wj2", "flsx")
-        Dim oResult As DialogResult
-        Dim aMess As List(Of String) = Run(
+        Dim oResult As DialogResult, bCallerOpen As Boolean
+        Dim oCaller As New Form, oDialog As forFlMult = Nothing
+        AddHandler oCaller.Shown,
             Sub()
-                Dim oForm As New forFlMult(oView, "")
-                oForm.Show()
-                oResult = oForm.DialogResult
-            End Sub, Answer(DialogResult.OK))
+                oDialog = New forFlMult(oView, "")
+                oResult = oDialog.ShowDialog()
+                oCaller.BeginInvoke(Sub()
+                                        bCallerOpen = oCaller.Visible
+                                        oCaller.Close()
+                                    End Sub)
+            End Sub
+        Dim aMess As List(Of String) = Run(Sub() Application.Run(oCaller), Sub(f) Return, Sub(f) Return, Answer(DialogResult.OK))
         Assert.StartsWith("当前项目没有设置‘文件分类’", aMess.Single())
         Assert.Equal(DialogResult.No, oResult)
+        Assert.True(bCallerOpen AndAlso oDialog.IsDisposed)
     End Sub
 
     <Fact>
