@@ -600,9 +600,10 @@ Partial Public Class forXxkAccessQx
         Dim oControl As Control
         For Each oControl In TabPage2.Controls
             If oControl.Name.Substring(0, 4).ToUpper = "PAN2" AndAlso oControl.Name.Substring(0, 7).ToUpper <> "PAN2BUT" Then
-                ' Mono keeps a cleared binding writing to its old view, so it is stopped first.
+                ' Mono keeps a cleared binding working between its old view and the box, so it is stopped first.
                 For Each oBinding As Binding In oControl.DataBindings
                     oBinding.DataSourceUpdateMode = DataSourceUpdateMode.Never
+                    oBinding.ControlUpdateMode = ControlUpdateMode.Never
                 Next
                 oControl.DataBindings.Clear()
                 oControl.Text = ""

@@ -139,6 +139,17 @@ Public Class XxkAccessQxTests
     End Sub
 
     <Fact>
+    Public Sub ANewUserGetsOnlyTheValuesTypedForIt()
+        Using oForm As forXxkAccessQx = Shown(New forXxkAccessQx(XxkView(zc_Folder)))
+            oForm.TabControl1.SelectedIndex = 1
+            Click(oForm, "but2Add")
+            Type(oForm.Pan2texYhmc, "li")
+            ClickFocused(oForm.but2Save)
+        End Using
+        Assert.Contains("li||Unlimited||1|0", Users())
+    End Sub
+
+    <Fact>
     Public Sub AfterTheLastUserIsDeletedAPlainSaveKeepsTheNowCurrentUser()
         RunSql(zc_File, "Insert Into YhCode Values ('sun', 'p5', 'Unlimited', '_K5', '', 0, 1)")
         Using oForm As forXxkAccessQx = Shown(New forXxkAccessQx(XxkView(zc_Folder)))
