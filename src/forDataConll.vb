@@ -111,6 +111,10 @@ Public Class forDataConll
 #Region "Button"
     Private Sub butEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butEdit.Click
         Dim nIndex As Integer = combSjj.SelectedIndex
+        If nIndex = -1 Then
+            MessageBox.Show("没有选择‘数据集’！", "提示")
+            Exit Sub
+        End If
         Dim cCipanName As String = za_DataConll(nIndex, 0)
         Dim cCipanPath As String = za_DataConll(nIndex, 1)
 
@@ -187,6 +191,10 @@ Public Class forDataConll
         If iForm.zn_Index < 0 Then Exit Sub
 
         Dim nIndex As Integer = combSjj.SelectedIndex
+        If nIndex = -1 Then
+            MessageBox.Show("没有选择‘数据集’！", "提示")
+            Exit Sub
+        End If
         Dim cThrowPath As String = za_DataConll(nIndex, 1)
         ' The shared connection is closed first when it points at this folder, so its files are
         ' not held open during deletion.
@@ -230,12 +238,18 @@ Public Class forDataConll
             End If
         Next
 
+        ' The admitted data set is gone, so the entry now at 0 is admitted only through its password.
+        zn_CurIndex = -1
         combSjj.Items.Clear()
         Comboadd(0)
     End Sub
 
     Private Sub butModiMm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butModiMm.Click
         Dim nIndex As Integer = combSjj.SelectedIndex
+        If nIndex = -1 Then
+            MessageBox.Show("没有选择‘数据集’！", "提示")
+            Exit Sub
+        End If
         Dim path As String = za_DataConll(nIndex, 1)
         Dim passWordt As String = claPubuni2.GetPassWord(path)
 
@@ -288,8 +302,7 @@ Public Class forDataConll
             ' mm holds the typed password, so a protected set leaves automatic selection disabled.
             Me.z_checkEnabled(CStr(mm))
         Else
-            ' After a delete, zn_CurIndex can point past the list. Setting it to -1 clears the
-            ' selection and blocks closing.
+            ' After a delete, zn_CurIndex is -1: the selection is cleared and closing is blocked.
             If zn_CurIndex > combSjj.Items.Count - 1 Then
                 zn_CurIndex = -1
             End If

@@ -51,14 +51,13 @@ Public Class forStartPW
     End Sub
     Private Sub z_Init()
         ' Column 1 of the array holds the data set path and column 0 its display name. Changing
-        ' the selection reloads the password and resets the counter to 0, so the count restarts
-        ' for each data set.
+        ' the selection reloads the password; the counter goes on, so switching data sets does
+        ' not restart the count.
         Dim fname As String = za_DataConll(Me.combSjj.SelectedIndex, 1)
         zc_PassWord = claPubuni2.GetPassWord(fname)
 
         texMm.Text = ""
         Me.ErrorProvider1.SetError(texMm, "")
-        zn_Times = 0
     End Sub
     Private Function z_CheckMm() As Boolean
         ' Input is trimmed but the stored password is not, so it must match exactly. Only a failed
@@ -149,6 +148,7 @@ Public Class forStartPW
         If myFor00.za_DataConll(myText, 1) <> dllLihe_cj.modGlobal.shaDataConllPath Then
             Call modDataConll.CurrDataConllSet(myText, myFor00.za_DataConll)
         End If
+        myFor00.Dispose()
 
         ' The list is rebuilt at the settings dialog's selection, then the password is reloaded.
         Call z_CombSjjInt(myText)

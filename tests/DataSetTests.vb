@@ -92,6 +92,18 @@ Public Class DataSetTests
     End Sub
 
     <Fact>
+    Public Sub WrongPasswordsCountOnAfterTheDataSetIsSwitched()
+        Using oForm As forStartPW = Shown(New forStartPW(0, {{"甲", NewDataSet("k1")}, {"乙", NewDataSet("k2")}}, 1))
+            For i As Integer = 1 To 5
+                oForm.combSjj.SelectedIndex = i Mod 2
+                oForm.texMm.Text = "x" & i
+                Click(oForm, "butConfirm")
+            Next
+            Assert.False(oForm.Visible)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SettingsEditAddAndDeleteDataSetsAndSaveTheList()
         Dim cA As String = NewDataSet(), cB As String = NewDataSet(), cD As String = NewDataSet()
         Dim cC As String = IO.Path.Combine(NewFolder(), "丙")
@@ -116,6 +128,27 @@ Public Class DataSetTests
             Click(oForm, "butCancel")
         End Using
         Assert.Equal({"1 0", cA & "~,~甲"}, IniLines())
+    End Sub
+
+    <Fact>
+    Public Sub DeletingTheAdmittedDataSetAsksForThePasswordOfTheOneThatTakesItsPlace()
+        Dim aSets(,) As String = {{"甲", NewDataSet()}, {"乙", NewDataSet("k1")}}
+        Using oForm As forDataConll = Shown(New forDataConll(aSets, 0, 0))
+            Dim cAsked As String = Nothing
+            Run(Sub() Click(oForm, "butDelete"),
+                Sub(f) Click(f, "butConfirm"),
+                Sub(f)
+                    cAsked = CType(f, forStartPW).combSjj.Text
+                    f.DialogResult = DialogResult.Cancel
+                End Sub)
+            Assert.Equal("乙", cAsked)
+            Assert.Equal(-1, oForm.combSjj.SelectedIndex)
+            Assert.Equal({"没有选择‘数据集’！", "没有选择‘数据集’！"},
+                         Run(Sub()
+                                 Click(oForm, "butEdit")
+                                 Click(oForm, "butModiMm")
+                             End Sub, Answer(DialogResult.OK), Answer(DialogResult.OK)))
+        End Using
     End Sub
 
     <Fact>
