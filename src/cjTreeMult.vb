@@ -15,6 +15,7 @@ Friend Class cjTreeMult
         Dim oNod0 As TreeNode          '代表第一层的目录节点
 
         Nodes.Clear()
+        zn_FlLens = 0
         Dim cWjflMore_bc As String     '保存在下面多个分类---字符串作为数组的形式表示(前、后都有逗点，实现查询)
 
         If oWj2View Is Nothing OrElse oWj2View.Count = 0 Then Exit Sub

@@ -69,6 +69,11 @@ Public Class RuleTests
             oTree.Nodes("FL29").Checked = False
             oTree.Nodes("FL30").Checked = True
             Assert.True(oTree.Nodes("FL30").Checked)
+            Assert.Empty(Run(Sub()
+                                 oTree.z_New(oTable.DefaultView, 0, "10")
+                                 oTree.Nodes("FL30").Checked = True
+                             End Sub))
+            Assert.True(oTree.Nodes("FL10").Checked AndAlso oTree.Nodes("FL30").Checked)
         End Using
     End Sub
 
