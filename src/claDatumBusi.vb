@@ -18,11 +18,11 @@ Public Class claDatumBusi
         End If
         Dim cTempPath As String
         cTempPath = dllCommon_cj.namStrings.GetLastFgfLeft(cXxkLjs, cGfgf).Trim()
-        ' If the part taken by GetLastFgfLeft is longer than 7 characters, it is the service
-        ' address and the rest is the database path. Otherwise the whole string is the service
-        ' base with no database path. Because the length is over 7, Substring(Length - 5) cannot
-        ' fail.
-        If cTempPath.Length > 7 Then
+        ' If the part taken by GetLastFgfLeft is longer than 7 characters and has a "/" after the
+        ' scheme, it is the service address and the rest is the database path. Otherwise the last
+        ' ":" is the scheme's or the port's, and the whole string is the service base with no
+        ' database path. Because the length is over 7, Substring(Length - 5) cannot fail.
+        If cTempPath.Length > 7 AndAlso cTempPath.IndexOf("/", 8) >= 0 Then
             If cTempPath.Substring(cTempPath.Length - 5).ToLower() = ".asmx" Then
                 strXxkLj.cUrlFPath = cTempPath
                 strXxkLj.cUrl = dllCommon_cj.namStrings.GetLastFgfLeft(strXxkLj.cUrlFPath, "/").Trim()

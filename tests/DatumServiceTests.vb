@@ -30,7 +30,7 @@ Public Class DatumServiceTests
     Public Sub TheAccessCheckAndATableReadGoThroughTheServiceInBothForms()
         Dim cOther As String = NewFolder()
         RunSql(MakeXxk(cOther), "Insert Into YhzCode Values ('G9', '九组', '')")
-        Dim oView As DataView = Wj8View("基库|http://127.0.0.1/datum|admin|pw1",
+        Dim oView As DataView = Wj8View("基库|http://127.0.0.1:80/datum|admin|pw1",
                                         "路径库|http://127.0.0.1/WebDatumDeal.asmx:" & cOther & "|admin|pw1",
                                         "错码|http://127.0.0.1/datum/|admin|pw9")
         Dim oBase As claDatumBus2 = claDatumBusi.CreaDatumBus2(oView(0))
