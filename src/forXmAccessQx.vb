@@ -56,7 +56,12 @@ Public Class forXmAccessQx
     End Sub
 
     Private Sub butOk_Click(sender As Object, e As EventArgs) Handles butOk.Click
-        z_save()
+        ' A failed save keeps the dialog open with the edits.
+        If z_save() = False Then
+            MessageBox.Show("更新源表有误！。" + vbCrLf + "没有将变更值保存到数据源，即变更操作无效！" + vbCrLf +
+                          "数据源表可能是只读共享，或正被他人独占使用。", "提示")
+            Exit Sub
+        End If
 
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
@@ -266,9 +271,9 @@ Public Class forXmAccessQx
 
     Private Function z_save() As Boolean
 
-        z_UpdateYhzFwqx()
+        If z_UpdateYhzFwqx() < 0 Then Return False
 
-        Return False
+        Return True
     End Function
 
 

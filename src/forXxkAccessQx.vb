@@ -358,10 +358,10 @@ Partial Public Class forXxkAccessQx
         DatumDea_.z_SplitXxkMm(zo_DatumBus_0.Mima, cYhmc, cYhMm)
         Dim YhRows() As DataRow
         Dim cWhere As String
-        cWhere = "YhName='" + cYhmc + "' AND GroupId='Unlimited'"
+        cWhere = "YhName='" + z_SqlStr(cYhmc) + "' AND (GroupId='Unlimited' OR GroupId='_0123456789')"
         YhRows = zo_YhTable.Select(cWhere)
         If YhRows Is Nothing OrElse YhRows.Length = 0 Then
-            cWhere = "GroupId='Unlimited'"
+            cWhere = "GroupId='Unlimited' OR GroupId='_0123456789'"
             YhRows = zo_YhTable.Select(cWhere)
 
             Dim cPreOthYhmc As String = ""

@@ -241,6 +241,22 @@ Public Class XxkAccessQxTests
     End Sub
 
     <Fact>
+    Public Sub MembersChangeWhereTheAdministratorsAreInTheOtherAdministratorGroup()
+        RunSql(zc_File, "Update YhzCode Set GroupId='_0123456789' Where GroupId='Unlimited'", "Update YhCode Set GroupId='_0123456789' Where GroupId='Unlimited'")
+        Using oForm As forXxkAccessQx = Shown(New forXxkAccessQx(XxkView(zc_Folder)))
+            SelectGroup(oForm, "编辑组")
+            Assert.Empty(Run(Sub() Click(oForm, "but1Bhyh"),
+                Sub(f)
+                    Dim oBhyh As forYhzYhfw = CType(f, forYhzYhfw)
+                    oBhyh.DataGridView3.Rows(0).Selected = True
+                    Click(oBhyh, "butDel")
+                    Click(oBhyh, "butConfirm")
+                End Sub))
+        End Using
+        Assert.Equal({"admin|pw1|_0123456789||1|0", "zhang|pw2|||1|0"}, Users())
+    End Sub
+
+    <Fact>
     Public Sub AGroupsProjectRightsAndRangesAreInsertedThenUpdated()
         Using oForm As forXxkAccessQx = Shown(New forXxkAccessQx(XxkView(zc_Folder)))
             SelectGroup(oForm, "编辑组")
@@ -290,6 +306,28 @@ Public Class XxkAccessQxTests
                     Click(oXm, "butOk")
                 End Sub)
             Assert.Equal({"101|G1|2|0|2|zhang|0|Je|0|1|0101" & vbCrLf & "02|0"}, Rights())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AFailedSaveOfTheRightsIsToldAndKeepsTheDialogOpen()
+        Using oForm As forXxkAccessQx = Shown(New forXxkAccessQx(XxkView(zc_Folder)))
+            SelectGroup(oForm, "编辑组")
+            Dim bOpen As Boolean
+            Dim aMess As List(Of String) = Run(Sub() Click(oForm, "but1XmSet"),
+                Sub(f)
+                    Dim oXm As forXmAccessQx = CType(f, forXmAccessQx)
+                    oXm.BindingContext(oXm.DataGridView1.DataSource).Position = 1
+                    oXm.comXmqx.SelectedIndex = 3
+                    RunSql(zc_File, "Alter Table YhzFwqx Rename To YhzFwqx_")
+                    Click(oXm, "butOk")
+                    bOpen = oXm.Visible
+                    Click(oXm, "butCancel")
+                End Sub,
+                Answer(DialogResult.OK), Answer(DialogResult.Yes))
+            Assert.StartsWith("更新源表有误！", aMess(0))
+            Assert.Equal("是否放弃编辑修改？", aMess(1))
+            Assert.True(bOpen)
         End Using
     End Sub
 
