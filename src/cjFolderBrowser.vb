@@ -13,6 +13,7 @@ Public Class cjFolderBrowser
         If oFolBrow.ShowDialog() = DialogResult.OK Then
             texDirectory.Text = oFolBrow.SelectedPath
         End If
+        oFolBrow.Dispose()
 
     End Sub
 

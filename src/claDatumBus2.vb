@@ -124,7 +124,7 @@ Public Class claDatumBus2
         cRet = oDatumBusi.DatumOpera3(Mima, cConnPara_jh, arrCommand1, arrCommand1a, enDetail)
         ' When nFlag is 1 and the batch fails, each command pair is retried on its own.
         ' arrCommand1a must have at least as many items as arrCommand1. Pairs that succeed stay
-        ' committed. cRet becomes the failing commands, one per line.
+        ' committed and are repeated on the backup. cRet becomes the failing commands, one per line.
         If cRet <> "" AndAlso nFlag = 1 Then
             cRet = ""
             Dim Commandd(0) As String
@@ -138,11 +138,15 @@ Public Class claDatumBus2
                 If cRetd <> "" Then
                     cRet &= Commandd(0) & ControlChars.NewLine
                     J = 0
+                ElseIf cBackConnPara_jh <> "" AndAlso enDetail = dllLihe_cj.Enums.DatumOperDetail.ExecHaveCommit Then
+                    oDatumBusi.DatumOpera3(Mima, cBackConnPara_jh, Commandd, Commanddd, enDetail)
                 End If
             Next
+            ' Each pair that succeeded is already on the backup.
+            Return cRet
         End If
-        ' The backup replays the full arrays, not only the pairs that succeeded. It runs only when
-        ' nothing failed and the mode is ExecHaveCommit.
+        ' The backup replays the full arrays. It runs only when the batch succeeded and the mode is
+        ' ExecHaveCommit.
         If cBackConnPara_jh <> "" AndAlso cRet = "" AndAlso enDetail = dllLihe_cj.Enums.DatumOperDetail.ExecHaveCommit Then
             oDatumBusi.DatumOpera3(Mima, cBackConnPara_jh, arrCommand1, arrCommand1a, enDetail)
         End If

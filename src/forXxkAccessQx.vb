@@ -306,6 +306,7 @@ Partial Public Class forXxkAccessQx
         If cErro <> "" Then
             MessageBox.Show("更新数据源有误。" + vbCrLf + "没有将变更值保存到数据源，即变更操作无效！" + vbCrLf +
                           "数据源表可能是只读共享，或正被他人独占使用。", "提示")
+            YhzRow.RejectChanges()
             Call but1Cancel_Click(New Object, New System.EventArgs())
             Return -1
         Else
@@ -328,7 +329,7 @@ Partial Public Class forXxkAccessQx
             Return False
         Else
             Dim YhRows() As DataRow
-            Dim cWhere As String = "GroupId='" + cGroupId + "'"
+            Dim cWhere As String = "GroupId='" + z_SqlStr(cGroupId) + "'"
             YhRows = zo_YhTable.Select(cWhere)
             If Not YhRows Is Nothing AndAlso YhRows.Length > 0 Then
                 MessageBox.Show("在‘用户’数据表中还有属于当前‘用户组’的用户，需先删除这些用户后，才能删除本‘用户组’！。", "提示")
@@ -340,7 +341,7 @@ Partial Public Class forXxkAccessQx
     Private Function z_GetYhNames(ByVal cGroupId As String) As String
         Dim cRet As String = ""
         Dim YhRows() As DataRow
-        Dim cWhere As String = "GroupId='" + cGroupId + "'"
+        Dim cWhere As String = "GroupId='" + z_SqlStr(cGroupId) + "'"
         YhRows = zo_YhTable.Select(cWhere)
         If Not YhRows Is Nothing AndAlso YhRows.Length > 0 Then
             Dim I As Integer
@@ -437,6 +438,7 @@ Partial Public Class forXxkAccessQx
             End If
         Catch eError As Exception
             MsgBox(eError.Message, MsgBoxStyle.Critical, "不能保存修改记录！")
+            Exit Sub
         End Try
 
         Call z_EditMode1(False)
@@ -495,7 +497,7 @@ Partial Public Class forXxkAccessQx
                     cBhyh = YhRow("YhName").ToString.Trim
                     cBhgroupId = YhRow("GroupId").ToString.Trim
                     If cBhgroupId <> cGroupId Then
-                        cWhere = "yhname='" + cBhyh + "'"
+                        cWhere = "yhname='" + z_SqlStr(cBhyh) + "'"
                         YhRows = zo_YhTable.Select(cWhere)
                         YhRows(0)("GroupId") = cGroupId
                         iAnjNum = iAnjNum + 1
@@ -509,7 +511,7 @@ Partial Public Class forXxkAccessQx
                     cBhyh = YhRow("YhName").ToString.Trim
                     cBhgroupId = YhRow("GroupId").ToString.Trim
                     If cBhgroupId = cGroupId Then
-                        cWhere = "yhname='" + cBhyh + "'"
+                        cWhere = "yhname='" + z_SqlStr(cBhyh) + "'"
                         YhRows = zo_YhTable.Select(cWhere)
                         YhRows(0)("GroupId") = ""
                         iAnjNum = iAnjNum + 1
@@ -612,7 +614,7 @@ Partial Public Class forXxkAccessQx
 
         Dim cFilter As String = ""
         If cGroupId.Length > 0 Then
-            cFilter = "GroupId='" + cGroupId + "'"
+            cFilter = "GroupId='" + z_SqlStr(cGroupId) + "'"
         Else
             cFilter = ""
         End If
@@ -833,6 +835,7 @@ Partial Public Class forXxkAccessQx
             If cErro <> "" Then
                 MessageBox.Show("更新数据源有误。" + vbCrLf + "没有将变更值保存到数据源，即变更操作无效！" + vbCrLf +
                               "数据源表可能是只读共享，或正被他人独占使用。", "提示")
+                YhRow.RejectChanges()
                 Call but2Cancel_Click(New Object, New System.EventArgs())
                 Return -1
             Else
@@ -1023,6 +1026,7 @@ Partial Public Class forXxkAccessQx
             End If
         Catch eError As Exception
             MsgBox(eError.Message, MsgBoxStyle.Critical, "不能保存修改记录！")
+            Exit Sub
         End Try
 
 
@@ -1075,6 +1079,7 @@ Partial Public Class forXxkAccessQx
             MessageBox.Show("在密码栏中不能有中文，或双字节字符！", "提示",
                     MessageBoxButtons.OK)
             Pan2texXxkMm.Focus()
+            e.Cancel = True
         End If
     End Sub
 
@@ -1093,7 +1098,7 @@ Partial Public Class forXxkAccessQx
             Return False
         End If
         Dim cWhere As String = ""
-        cWhere = cZdmc + "='" + cZdValue + "'"
+        cWhere = cZdmc + "='" + z_SqlStr(cZdValue) + "'"
         Dim oRows() As DataRow = Nothing
         oRows = oTable.Select(cWhere)
         If oRows.Length > 1 Then

@@ -204,6 +204,7 @@ Public Class forXxkSele
             Next
             dt.AcceptChanges()
             MyArr = Nothing
+            dt.DefaultView.Sort = "xxksx"
             z_GetSeleDtView = dt.DefaultView
         End If
     End Function
