@@ -20,6 +20,16 @@ Public Class XxkAccessQxTests
         oForm.BindingContext(oView).Position = oView.Cast(Of DataRowView)().ToList().FindIndex(Function(r) CStr(r("YhName")) = cName)
     End Sub
 
+    ''' <summary>Answers the member dialog (forYhzYhfw): the first member leaves the group.</summary>
+    Private Function RemoveFirstMember() As Action(Of Form)
+        Return Sub(f)
+                   Dim oBhyh As forYhzYhfw = CType(f, forYhzYhfw)
+                   oBhyh.DataGridView3.Rows(0).Selected = True
+                   Click(oBhyh, "butDel")
+                   Click(oBhyh, "butConfirm")
+               End Sub
+    End Function
+
     <Fact>
     Public Sub GroupsAreAddedEditedCancelledAndDeleted()
         Using oForm As forXxkAccessQx = Shown(New forXxkAccessQx(XxkView(zc_Folder)))
@@ -228,12 +238,7 @@ Public Class XxkAccessQxTests
             SelectGroup(oForm, "管理员组")
             Dim aMess As List(Of String) = Run(
                 Sub() Click(oForm, "but1Bhyh"),
-                Sub(f)
-                    Dim oBhyh As forYhzYhfw = CType(f, forYhzYhfw)
-                    oBhyh.DataGridView3.Rows(0).Selected = True
-                    Click(oBhyh, "butDel")
-                    Click(oBhyh, "butConfirm")
-                End Sub,
+                RemoveFirstMember(),
                 Answer(DialogResult.OK))
             Assert.Equal({"用户名称：admin" & vbCrLf & "该用户是‘管理员组’中的唯一用户，不能变更！"}, aMess)
         End Using
@@ -245,13 +250,7 @@ Public Class XxkAccessQxTests
         RunSql(zc_File, "Update YhzCode Set GroupId='_0123456789' Where GroupId='Unlimited'", "Update YhCode Set GroupId='_0123456789' Where GroupId='Unlimited'")
         Using oForm As forXxkAccessQx = Shown(New forXxkAccessQx(XxkView(zc_Folder)))
             SelectGroup(oForm, "编辑组")
-            Assert.Empty(Run(Sub() Click(oForm, "but1Bhyh"),
-                Sub(f)
-                    Dim oBhyh As forYhzYhfw = CType(f, forYhzYhfw)
-                    oBhyh.DataGridView3.Rows(0).Selected = True
-                    Click(oBhyh, "butDel")
-                    Click(oBhyh, "butConfirm")
-                End Sub))
+            Assert.Empty(Run(Sub() Click(oForm, "but1Bhyh"), RemoveFirstMember()))
         End Using
         Assert.Equal({"admin|pw1|_0123456789||1|0", "zhang|pw2|||1|0"}, Users())
     End Sub
