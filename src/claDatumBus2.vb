@@ -127,19 +127,18 @@ Public Class claDatumBus2
         ' committed and are repeated on the backup. cRet becomes the failing commands, one per line.
         If cRet <> "" AndAlso nFlag = 1 Then
             cRet = ""
-            Dim Commandd(0) As String
-            Dim Commanddd(0) As String
-            Dim I, J As Integer
+            Dim arrPair1(0) As String
+            Dim arrPair1a(0) As String
+            Dim I As Integer
             For I = 0 To arrCommand1.Length - 1
-                Commandd(0) = arrCommand1(I)
-                Commanddd(0) = arrCommand1a(I)
-                Dim cRetd As String = oDatumBusi.DatumOpera3(Mima, cConnPara_jh, Commandd, Commanddd, enDetail)
+                arrPair1(0) = arrCommand1(I)
+                arrPair1a(0) = arrCommand1a(I)
+                Dim cPairRet As String = oDatumBusi.DatumOpera3(Mima, cConnPara_jh, arrPair1, arrPair1a, enDetail)
 
-                If cRetd <> "" Then
-                    cRet &= Commandd(0) & ControlChars.NewLine
-                    J = 0
+                If cPairRet <> "" Then
+                    cRet &= arrPair1(0) & ControlChars.NewLine
                 ElseIf cBackConnPara_jh <> "" AndAlso enDetail = dllLihe_cj.Enums.DatumOperDetail.ExecHaveCommit Then
-                    oDatumBusi.DatumOpera3(Mima, cBackConnPara_jh, Commandd, Commanddd, enDetail)
+                    oDatumBusi.DatumOpera3(Mima, cBackConnPara_jh, arrPair1, arrPair1a, enDetail)
                 End If
             Next
             ' Each pair that succeeded is already on the backup.
@@ -204,35 +203,25 @@ Public Class claDatumBus2
             ' The key is quote-escaped because it is concatenated into the SQL literal.
             arrSqlComm(I) = cSqlCommand & arrDelConn(I).Replace("'", "''") & "'"
         Next
-        Dim cReturnStr As String
-        cReturnStr = DatumExec_Tran(arrSqlComm)
+        DatumExec_Tran(arrSqlComm)
     End Sub
     ''' <summary>
     ''' 获取信息库的权限
     ''' </summary>
     Public Function GetXxkQx_n() As dllLihe_cj.Enums.XxkAccessQx
-        Dim cCommandStr As String = ""
-        Dim enRet As dllLihe_cj.Enums.XxkAccessQx
         ' The empty command is passed on purpose, since GetAccessQx_n needs no SQL. The numeric
         ' result is cast directly to XxkAccessQx.
-        enRet = CType(CInt(oDatumBusi.DatumDealOper(Mima, cConnPara_jh, cCommandStr, dllLihe_cj.Enums.DatumOperDetail.GetAccessQx_n)), dllLihe_cj.Enums.XxkAccessQx)
-        Return enRet
+        Return CType(CInt(oDatumBusi.DatumDealOper(Mima, cConnPara_jh, "", dllLihe_cj.Enums.DatumOperDetail.GetAccessQx_n)), dllLihe_cj.Enums.XxkAccessQx)
     End Function
     Public Function GetXxkTable(ByVal cCommandStr As String, ByVal cTbName As String) As DataTable
         Return oDatumBusi.DatumDealAcce(Mima, cConnPara_jh, cCommandStr, cTbName)
     End Function
     Public Function GetXxkView(ByVal cCommandStr As String, ByVal cTbName As String, ByVal cSortFD As String) As DataView
-        Dim oTempTb As DataTable
-        Dim oTempView As DataView
-        oTempTb = GetXxkTable(cCommandStr, cTbName)
-        oTempView = CreaTbView(oTempTb, cSortFD)
-        Return oTempView
+        Return CreaTbView(GetXxkTable(cCommandStr, cTbName), cSortFD)
     End Function
 
     Public Function GetExeScalar(ByVal cCommandStr As String) As Object
-        Dim bEnable As Object
-        bEnable = oDatumBusi.DatumDealOper(Mima, cConnPara_jh, cCommandStr, dllLihe_cj.Enums.DatumOperDetail.GetExeScalar)
-        Return bEnable
+        Return oDatumBusi.DatumDealOper(Mima, cConnPara_jh, cCommandStr, dllLihe_cj.Enums.DatumOperDetail.GetExeScalar)
     End Function
 
 End Class

@@ -8,7 +8,7 @@ Public Class claDatumBusi
         Dim cXxkLjs As String
         Dim strXxkLj As struXxkLj = Nothing
         cXxkLjs = cXxklj.Trim()
-        Const cGfgf As String = ":"
+        Const cFgf As String = ":"
         strXxkLj.cXxkPath = cXxkLjs
         strXxkLj.cUrlFPath = ""
         strXxkLj.cUrl = ""
@@ -17,7 +17,7 @@ Public Class claDatumBusi
             Return strXxkLj
         End If
         Dim cTempPath As String
-        cTempPath = dllCommon_cj.namStrings.GetLastFgfLeft(cXxkLjs, cGfgf).Trim()
+        cTempPath = dllCommon_cj.namStrings.GetLastFgfLeft(cXxkLjs, cFgf).Trim()
         ' If the part taken by GetLastFgfLeft is longer than 7 characters and has a "/" after the
         ' scheme, it is the service address and the rest is the database path. Otherwise the last
         ' ":" is the scheme's or the port's, and the whole string is the service base with no
@@ -32,7 +32,7 @@ Public Class claDatumBusi
                 strXxkLj.cUrlFPath = cTempPath & "/WebDatumDeal.asmx"
                 strXxkLj.cUrl = cTempPath
             End If
-            strXxkLj.cXxkPath = dllCommon_cj.namStrings.GetLastFgfRight(cXxkLjs, cGfgf).Trim()
+            strXxkLj.cXxkPath = dllCommon_cj.namStrings.GetLastFgfRight(cXxkLjs, cFgf).Trim()
         Else
             ' A trailing "/" is removed so the appended "/WebDatumDeal.asmx" does not produce
             ' "//".
@@ -122,10 +122,7 @@ Public Class claDatumBusi
 
 
     Private Shared Function SjjConnPara_jh(ByVal cSjjlj As String) As String
-
-        Dim cSjkFile As String
-        cSjkFile = cSjjlj & "\JL.sdf"
-        Return LocaConnPara_jh(cSjkFile)
+        Return LocaConnPara_jh(cSjjlj & "\JL.sdf")
     End Function
     Private Shared Function z_GetXxkMM(ByVal cYhname As String, ByVal cAccessMm As String, ByVal nDaType_n As Integer) As String
         ' Fields are joined with "~,~". Example: "u", "p", 2 gives "u~,~p~,~2". The values
@@ -164,10 +161,8 @@ Public Class claDatumBusi
     ''' <param name="cTbName">表名称</param>
     Public Shared Function GetJlTable(ByVal cTbName As String, ByVal cSqlCommand As String) As DataTable
         Dim cConnPara_jh As String
-        Dim oTable As DataTable
         cConnPara_jh = SjjConnPara_jh(dllLihe_cj.modGlobal.shaDataConllPath)
-        oTable = dllLihe_cj.DatumDea_s.GetTable(cConnPara_jh, cSqlCommand, cTbName)
-        Return oTable
+        Return dllLihe_cj.DatumDea_s.GetTable(cConnPara_jh, cSqlCommand, cTbName)
     End Function
 
     ''' <summary>
@@ -253,8 +248,7 @@ Public Class claDatumBusi
         ' Tmp_cXxkRelaPath cache stops a second service call.
         strXxkLj = SplitXxkLj(oWj8RowV)
         cBackConnPara_jh = z_GetBackConnPara(oWj8RowV)
-        Dim oTemp As New claDatumBus2(cXxkMM, cConnPara_jh, strXxkLj.cUrlFPath, cBackConnPara_jh)
-        Return oTemp
+        Return New claDatumBus2(cXxkMM, cConnPara_jh, strXxkLj.cUrlFPath, cBackConnPara_jh)
     End Function
     Private Shared Function z_GetBackConnPara(ByVal oWj8RowV As DataRowView) As String
         ' A backup is built only for SqlCe databases on a local path with zdbf set. An empty

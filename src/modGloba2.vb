@@ -20,8 +20,7 @@ Public Class modGloba2
     End Function
 
     Public Shared Function InstallPath() As String
-        Dim cPath As String = shaDefaultPath
-        Return cPath
+        Return shaDefaultPath
     End Function
 
 End Class

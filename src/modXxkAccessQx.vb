@@ -47,16 +47,13 @@ Public Class modXxkAccessQx
                 aCommand1a(i) = "--NO--NO"
             Next
         End If
-        Dim enDatumOperDetail As Enums.DatumOperDetail = Enums.DatumOperDetail.Add
-        Dim bn_month As Integer = 1
-
         ' Row 0 of zo_Wj8View is skipped; only rows from 1 on are changed here.
         For i As Integer = 1 To forXxkAccessQx.zo_Wj8View.Count - 1
             '-- 从aCommand1()中排除(1)用户删除条码；
             Dim aCommand1_copy() As String = z_ChecCommandArr(forXxkAccessQx.zo_Wj8View(i), aCommand1)
             Dim oDatumBus As claDatumBus2 = claDatumBusi.CreaDatumBus2(forXxkAccessQx.zo_Wj8View(i))
 
-            Dim cResult As String = oDatumBus.z_DatumOpera3FromArr(aCommand1_copy, aCommand1a, enDatumOperDetail, bn_month)
+            Dim cResult As String = oDatumBus.z_DatumOpera3FromArr(aCommand1_copy, aCommand1a, Enums.DatumOperDetail.Add, 1)
             ' Only databases that return a message are listed, each under its xxkmc name.
             If cResult <> "" Then z_ChangeOtherXxk += ControlChars.NewLine & forXxkAccessQx.zo_Wj8View(i)("xxkmc") & vbCrLf & cResult & vbCrLf
         Next
@@ -67,7 +64,6 @@ Public Class modXxkAccessQx
         ' rather than being removed, which keeps the indexes aligned with aCommand1a.
         Dim aCommand_copy() As String = CType(aCommand.Clone, String())
 
-        Dim cTitle As String = "Delete From YhCode Where YhName='"
         For i As Integer = 0 To aCommand_copy.Length - 1
 
             If z_CanYhCode(oWj8RowV, aCommand_copy(i)) = False Then
@@ -92,15 +88,15 @@ Public Class modXxkAccessQx
 
         '-- 不允许删除唯一的不受限用户
         If odtb.Rows.Count = 1 Then
-            Dim cYhName_Delate As String
+            Dim cYhName_Delete As String
             Dim cYhName As String = odtb.Rows(0)("YhName").ToString.Trim
             ' "...YhName='abc'" and "...YhName='abc' AND UniqueKey='k'" give "abc'", then "abc", and
             ' the name is compared ignoring case. With several unrestricted users, any delete passes.
-            cYhName_Delate = cCommand1.Substring(cTitle.Length)
-            If cYhName_Delate.Contains("' AND ") Then cYhName_Delate = cYhName_Delate.Substring(0, cYhName_Delate.IndexOf("' AND ") + 1)
-            If cYhName_Delate.Substring(cYhName_Delate.Length - 1) = "'" Then
-                Dim cYhName_Delate_End As String = cYhName_Delate.Substring(0, cYhName_Delate.Length - 1)
-                If cYhName.ToUpper = cYhName_Delate_End.ToUpper Then Return False
+            cYhName_Delete = cCommand1.Substring(cTitle.Length)
+            If cYhName_Delete.Contains("' AND ") Then cYhName_Delete = cYhName_Delete.Substring(0, cYhName_Delete.IndexOf("' AND ") + 1)
+            If cYhName_Delete.Substring(cYhName_Delete.Length - 1) = "'" Then
+                Dim cYhName_Delete_End As String = cYhName_Delete.Substring(0, cYhName_Delete.Length - 1)
+                If cYhName.ToUpper = cYhName_Delete_End.ToUpper Then Return False
             End If
         End If
         Return True
