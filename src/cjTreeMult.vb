@@ -149,7 +149,6 @@ Friend Class cjTreeMult
                 z_GetNode = z_GetNode(oPareNodNext, cNodName)
             End If
         Catch ex As Exception
-            Dim nTmp As Integer = 0
         End Try
     End Function
     Private Sub z_GetCheckNodes(ByVal oNode0 As TreeNode, ByVal aCheckedWjfl() As String)

@@ -26,14 +26,14 @@ Public Class forCommRadio
         Dim h As Integer
         h = 22
         ' Each option takes 22 pixels plus 6 of padding on each side; three options give 78.
-        Me.Panel1.Height = nTop + 22 * nCount + 6   '创建RadioButton
+        Me.Panel1.Height = nTop + h * nCount + 6   '创建RadioButton
         For i As Integer = 0 To nCount - 1
             Dim lboNew As New cjRadioButton
             lboNew.AutoSize = True
             lboNew.Text = aArr(i)
             lboNew.Name = "Radio_" + i.ToString
             lboNew.Left = nLeft
-            lboNew.Top = nTop + i * 22
+            lboNew.Top = nTop + i * h
             Me.Panel1.Controls.Add(lboNew)
             If i = 0 Then lboNew.Checked = True     '默认选择第一个
         Next

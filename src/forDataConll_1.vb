@@ -31,10 +31,10 @@ Public Class forDataConll_1
 
 #End Region
     Private Sub forDataConll_1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.HelpProvider1.SetHelpKeyword(Me, CStr(43))
+        Me.HelpProvider1.SetHelpKeyword(Me, "43")
     End Sub
     Private Sub forDataConll_1_HelpButtonClicked(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.HelpButtonClicked
-        System.Windows.Forms.Help.ShowHelp(Me, "ZalvofenHelp.chm", HelpNavigator.TopicId, CStr(43))
+        System.Windows.Forms.Help.ShowHelp(Me, "ZalvofenHelp.chm", HelpNavigator.TopicId, "43")
     End Sub
     Private Sub butConfirm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butConfirm.Click
         Dim cPath As String

@@ -26,12 +26,12 @@ Public Class forFlMult
 
 #End Region
     Private Sub forFlMult_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.HelpProvider1.SetHelpKeyword(Me, CStr(13))
+        Me.HelpProvider1.SetHelpKeyword(Me, "13")
     End Sub
 
     Private Sub forFlMult_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         If FlTreeMult.Nodes.Count = 0 Then
-            MessageBox.Show("当前项目没有设置‘文件分类’，故没有选择项。" & Chr(13) & Chr(10) & "注：在‘信息库向导’中可设置文件分类。", _
+            MessageBox.Show("当前项目没有设置‘文件分类’，故没有选择项。" & vbCrLf & "注：在‘信息库向导’中可设置文件分类。", _
              "提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ' DialogResult is set to No before closing, so the caller can tell an empty category
             ' tree apart from a plain cancel.
@@ -54,8 +54,8 @@ Public Class forFlMult
     Private Sub forFlMult_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
 
     End Sub
-    Private Sub forFlEdit_HelpButtonClicked(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.HelpButtonClicked
-        System.Windows.Forms.Help.ShowHelp(Me, "ZalvofenHelp.chm", HelpNavigator.TopicId, CStr(13))
+    Private Sub forFlMult_HelpButtonClicked(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.HelpButtonClicked
+        System.Windows.Forms.Help.ShowHelp(Me, "ZalvofenHelp.chm", HelpNavigator.TopicId, "13")
     End Sub
     Private Sub forFlMult_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 

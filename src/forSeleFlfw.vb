@@ -28,7 +28,7 @@ Public Class forSeleFlfw
         z_CtrlsBuju_bc()
     End Sub
 
-    Private Sub forFlMult_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub forSeleFlfw_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         If Me.FlTreeMult.Nodes.Count = 0 Then
             MessageBox.Show("当前项目没有设置‘文件分类’，故没有选择项。" + vbCrLf + "注：在‘信息库向导’中可设置文件分类。", "提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.DialogResult = Windows.Forms.DialogResult.No

@@ -93,13 +93,13 @@ Public Class forSeleYhfw
         Dim dc As New DataColumn("YhName_3", GetType(String))   '分隔后的用户名
         Me.zo_YhmcTable3.Columns.Add(dc)
 
-        Dim CC1() As String = dllCommon_cj.namArrays.StrToArr(cYhfw_m, False)
-        If Not CC1 Is Nothing Then
-            If CC1.Length > 0 Then
+        Dim aYhmc() As String = dllCommon_cj.namArrays.StrToArr(cYhfw_m, False)
+        If Not aYhmc Is Nothing Then
+            If aYhmc.Length > 0 Then
                 Dim i As Integer
-                For i = 0 To CC1.Length - 1
-                    Dim CC2() As String = {CC1(i)}
-                    Me.zo_YhmcTable3.Rows.Add(CC2)
+                For i = 0 To aYhmc.Length - 1
+                    Dim aRow() As String = {aYhmc(i)}
+                    Me.zo_YhmcTable3.Rows.Add(aRow)
                 Next
             End If
         End If
@@ -131,8 +131,8 @@ Public Class forSeleYhfw
 
 
         ' The row count taken before adding tells whether anything new was added.
-        Dim C1 As Integer = Me.zo_YhmcTable3.Rows.Count
-        Dim atv(0) As String
+        Dim nRowCount As Integer = Me.zo_YhmcTable3.Rows.Count
+        Dim aRow(0) As String
         Dim tsMsg As String = ""
         For Each row1 As DataGridViewRow In Me.DataGridView2.SelectedRows
             Dim cYhmc1 As String = row1.Cells("YhName").Value.Trim
@@ -140,10 +140,10 @@ Public Class forSeleYhfw
             ' of being added twice.
             Dim dr1() As DataRow = zo_YhmcTable3.Select("YhName_3='" & cYhmc1.Replace("'", "''") & "'")
             If dr1 Is Nothing OrElse dr1.Length = 0 Then
-                atv(0) = cYhmc1
-                ' Rows.Add copies the array's values into a new row, so atv can be reused on each
+                aRow(0) = cYhmc1
+                ' Rows.Add copies the array's values into a new row, so aRow can be reused on each
                 ' pass.
-                Call zo_YhmcTable3.Rows.Add(atv)
+                Call zo_YhmcTable3.Rows.Add(aRow)
             Else : tsMsg += cYhmc1 & vbCrLf
             End If
         Next
@@ -152,7 +152,7 @@ Public Class forSeleYhfw
                              & tsMsg, "提示")
         End If
 
-        If Me.zo_YhmcTable3.Rows.Count > C1 Then
+        If Me.zo_YhmcTable3.Rows.Count > nRowCount Then
             Me.zl_IsChanged = True
             Call Me.zo_YhmcTable3.AcceptChanges()
         End If
@@ -176,11 +176,11 @@ Public Class forSeleYhfw
     End Sub
 
     Private Sub combYhfw_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combYhfw.SelectedIndexChanged
-        Dim C1 As Integer = Me.combYhfw.SelectedIndex
-        If C1 = 0 Then
+        Dim nIndex As Integer = Me.combYhfw.SelectedIndex
+        If nIndex = 0 Then
             Me.zc_GroupId_yhfw = ""
         Else
-            Me.zc_GroupId_yhfw = modXxkAccessQx.z_GetGroupId(forXxkAccessQx.zo_YhzView, C1 - 1)
+            Me.zc_GroupId_yhfw = modXxkAccessQx.z_GetGroupId(forXxkAccessQx.zo_YhzView, nIndex - 1)
         End If
 
         Call Me.FreshGridView2(Me.zc_GroupId_yhfw)

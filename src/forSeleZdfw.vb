@@ -26,45 +26,45 @@ Public Class forSeleZdfw
     End Sub
 
     Private Function GetWj1bView(ByVal cZdfw_m As String, ByVal cBmc As String) As DataView
-        Dim zo_View As DataView = Nothing   '视图
-        Dim zo_Table As DataTable   '表
+        Dim oView As DataView = Nothing   '视图
+        Dim oTable As DataTable   '表
         Dim cSelect As String   '选择语句
         Dim cTbname As String   '表名
-        Dim zo_One As DataRowView   '记录
-        Dim cCriter As String, zo_Rows() As DataRow, nRowCount As Integer, i As Integer
+        Dim oRowV As DataRowView   '记录
+        Dim cCriter As String, oRows() As DataRow, i As Integer
 
         cSelect = "Select sx_yh, sx_mc, sx_zd, sx_sx From wj1b Where bmc='" & Replace(cBmc, "'", "''") & "'"
         cTbname = "Wj1b"
-        zo_Table = forXxkAccessQx.zo_DatumBus_0.GetXxkTable(cSelect, cTbname)
-        zo_View = forXxkAccessQx.zo_DatumBus_0.CreaTbView(zo_Table, "sx_sx")
+        oTable = forXxkAccessQx.zo_DatumBus_0.GetXxkTable(cSelect, cTbname)
+        oView = forXxkAccessQx.zo_DatumBus_0.CreaTbView(oTable, "sx_sx")
 
-        For Each zo_One In zo_View
+        For Each oRowV In oView
             ' Overwrites any stored value, so only names in cZdfw_m come in ticked.
-            zo_One("sx_yh") = False
+            oRowV("sx_yh") = False
         Next
 
         '根据排除项添入
         Dim asZdfw() As String = CType(StrToArr(cZdfw_m, False), String())
         ' A null or empty list leaves every row unticked.
         If asZdfw Is Nothing = False AndAlso asZdfw.Length > 0 Then
-            zo_Table = zo_View.Table
+            oTable = oView.Table
             With asZdfw
                 For i = 0 To .Length - 1
                     ' Doubling single quotes keeps a name containing one a literal in the filter.
                     cCriter = "sx_zd='" & Replace(asZdfw(i), "'", "''") & "'"
-                    zo_Rows = zo_Table.Select(cCriter)
-                    If zo_Rows Is Nothing = False AndAlso zo_Rows.Length > 0 Then
+                    oRows = oTable.Select(cCriter)
+                    If oRows Is Nothing = False AndAlso oRows.Length > 0 Then
                         ' Only the first row with this field name is ticked; names with no
                         ' matching row are ignored.
-                        zo_Rows(0).Item("sx_yh") = True
+                        oRows(0).Item("sx_yh") = True
                     End If
                 Next
             End With
         End If
         ' Marks the preset ticks as unchanged, so row states afterwards show only the user's own
         ' edits.
-        zo_View.Table.AcceptChanges()   '一定要做，否则不行
-        GetWj1bView = zo_View
+        oView.Table.AcceptChanges()   '一定要做，否则不行
+        GetWj1bView = oView
     End Function
     Private Sub FreshGridView()
         ' Without this the grid would also add columns for sx_zd and sx_sx.

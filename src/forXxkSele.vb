@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Data.SqlServerCe
 Imports dllCommon_cj
 Public Class forXxkSele
 

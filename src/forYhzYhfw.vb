@@ -19,7 +19,7 @@ Public Class forYhzYhfw
         FreshGridView3(cGroupId)
     End Sub
 
-    Private Sub forSeleYhfw_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub forYhzYhfw_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         dllLihe_cj.modGlobal.z_CtrlsBuju_Grid(Me.DataGridView2)
         dllLihe_cj.modGlobal.z_CtrlsBuju_Grid(Me.DataGridView3)
     End Sub
@@ -30,10 +30,10 @@ Public Class forYhzYhfw
     End Sub
 
     Private Sub FreshGridView2(ByVal cGroupId As String)
-        Dim gcc_box As String
-        gcc_box = "Select a.YhName, b.GroupName, a.GroupId From YhCode a Left Outer Join YhzCode b On a.GroupId = b.GroupId " & _
+        Dim gcc_Sql As String
+        gcc_Sql = "Select a.YhName, b.GroupName, a.GroupId From YhCode a Left Outer Join YhzCode b On a.GroupId = b.GroupId " & _
                   "Where a.GroupId<>'" & Replace(zc_GroupId, "'", "''") & "' AND a.IsForbid_i=0"
-        zo_YhmcTable2 = forXxkAccessQx.zo_DatumBus_0.GetXxkTable(gcc_box, "YhmcTable2")
+        zo_YhmcTable2 = forXxkAccessQx.zo_DatumBus_0.GetXxkTable(gcc_Sql, "YhmcTable2")
 
         DataGridView2.DataMember = Nothing
         DataGridView2.DataSource = Nothing
@@ -46,10 +46,10 @@ Public Class forYhzYhfw
     End Sub
 
     Private Sub FreshGridView3(ByVal cGroupId As String)
-        Dim gcc_box As String
-        gcc_box = "Select a.YhName, b.GroupName, a.GroupId From YhCode a Left Outer Join YhzCode b On a.GroupId = b.GroupId " & _
+        Dim gcc_Sql As String
+        gcc_Sql = "Select a.YhName, b.GroupName, a.GroupId From YhCode a Left Outer Join YhzCode b On a.GroupId = b.GroupId " & _
                   "Where a.GroupId='" & Replace(zc_GroupId, "'", "''") & "' AND a.IsForbid_i=0"
-        zo_YhmcTable3 = forXxkAccessQx.zo_DatumBus_0.GetXxkTable(gcc_box, "YhmcTable3")
+        zo_YhmcTable3 = forXxkAccessQx.zo_DatumBus_0.GetXxkTable(gcc_Sql, "YhmcTable3")
         ' Member rows show only the user name, so their group name is blanked.
         For Each gco_Row As DataRow In zo_YhmcTable3.Rows
             gco_Row.Item("GroupName") = ""
@@ -70,15 +70,15 @@ Public Class forYhzYhfw
     Private Function z_XxkQx_Modi(ByVal cYhmc As String, ByVal cGroupId As String, _
                          ByVal nFlag1 As Integer, ByVal nFlag2 As Integer) As Boolean
         Dim gcc_Admin As String = "Unlimited"
-        Dim gcc_box3 As String
+        Dim gcc_Where As String
         Dim gcr_data As DataRow()
 
         ' Adding to a non-admin group: a user taken out of "Unlimited" is refused once the admin
         ' rows left in the outside list are no more than those already picked. Example: 2 admin
         ' rows, both selected; the first passes (2 > 1), the second fails (2 <= 2).
         If nFlag1 = 0 AndAlso zc_GroupId <> gcc_Admin AndAlso cGroupId = gcc_Admin Then
-            gcc_box3 = "GroupId='" & gcc_Admin & "'"
-            gcr_data = zo_YhmcTable2.Select(gcc_box3)
+            gcc_Where = "GroupId='" & gcc_Admin & "'"
+            gcr_data = zo_YhmcTable2.Select(gcc_Where)
             If gcr_data Is Nothing OrElse gcr_data.Length <= nFlag2 Then
                 MessageBox.Show("用户名称：" & cYhmc & vbCrLf & "该用户是‘管理员组’中的唯一用户，不能变更！", "提示")
                 Return False
