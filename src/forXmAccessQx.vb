@@ -75,11 +75,7 @@ Public Class forXmAccessQx
         ' Any close without OK asks for confirmation, including Cancel and the window close box.
         ' butOk sets OK before Close, so it skips the prompt.
         If Me.DialogResult <> Windows.Forms.DialogResult.OK Then
-            Dim cMsg As String
-            Dim DialogResult1 As DialogResult
-            cMsg = "是否放弃编辑修改？"
-            DialogResult1 = MessageBox.Show(cMsg, "提示", MessageBoxButtons.YesNo)
-            If DialogResult1 <> System.Windows.Forms.DialogResult.Yes Then e.Cancel = True
+            If MessageBox.Show("是否放弃编辑修改？", "提示", MessageBoxButtons.YesNo) <> System.Windows.Forms.DialogResult.Yes Then e.Cancel = True
         End If
     End Sub
 
@@ -92,7 +88,7 @@ Public Class forXmAccessQx
     End Function
 
     Private Function GetXmqxView() As DataView
-        Dim cTmpSql, cTmpXxkName As String
+        Dim cTmpSql, cTmpTbName As String
         Dim tmpTable As DataTable
         Dim tmpView As DataView = Nothing
 
@@ -101,9 +97,9 @@ Public Class forXmAccessQx
         cTmpSql = "Select a.bmc, a.bxm, a.xmsx, a.bylms, b.XmQx_i, b.WjdjAllow_i, b.Yhfw_i, b.Yhfw_m, b.Zdfw_i, b.Zdfw_m, b.Fjgl_i, b.FLfw_i, b.Flfw_m, b.Wjnr_i, b.UniqueKey" &
             " from wj5 a Left Outer Join YhzFwqx b On a.bmc=b.bmc and b.GroupId='" & z_SqlStr(zc_GroupId) & "'" &
             " Where a.bmc<>'998' AND a.bmc<>'999' AND a.bzx=0"
-        cTmpXxkName = "cTb1"
+        cTmpTbName = "cTb1"
 
-        tmpTable = forXxkAccessQx.zo_DatumBus_0.GetXxkTable(cTmpSql, cTmpXxkName)
+        tmpTable = forXxkAccessQx.zo_DatumBus_0.GetXxkTable(cTmpSql, cTmpTbName)
 
         ' If the query returns no table, the function returns Nothing.
         If Not tmpTable Is Nothing Then
@@ -171,14 +167,14 @@ Public Class forXmAccessQx
 
 
     Private Function HasYhmc(cBmc As String) As Boolean
-        Dim cSql, cInt_CWj As String, cTmp As String
+        Dim cSql, cSx_zdYhmc As String, cTmp As String
 
         HasYhmc = False
 
-        cInt_CWj = dllLihe_cj.modSxAutoValue.AutoValSxZd(dllLihe_cj.modSxAutoValue.enuAutoValueSx.用户名, Nothing)
+        cSx_zdYhmc = dllLihe_cj.modSxAutoValue.AutoValSxZd(dllLihe_cj.modSxAutoValue.enuAutoValueSx.用户名, Nothing)
         ' True only when wj1b has a row for this project whose sx_zd equals the auto-value field
         ' for 用户名.
-        cSql = "Select sx_zd From wj1b Where bmc='" & z_SqlStr(cBmc) & "' AND sx_zd='" & z_SqlStr(cInt_CWj) & "'"
+        cSql = "Select sx_zd From wj1b Where bmc='" & z_SqlStr(cBmc) & "' AND sx_zd='" & z_SqlStr(cSx_zdYhmc) & "'"
         cTmp = CStr(forXxkAccessQx.zo_DatumBus_0.GetExeScalar(cSql))
 
         If Not (cTmp Is Nothing OrElse cTmp.Length <= 0) Then HasYhmc = True
@@ -283,9 +279,8 @@ Public Class forXmAccessQx
         Dim nUniqueFoot, nValueFoot, nTmpYhfw, nTmpZdfw, nTmpFjgl, nTmpXmqx, nTmpWjdj, nTmpFlfw, nTmpWjnr As Integer
         Dim a_cSqlTexts() As String = Nothing, a_cSqlValuePara() As String = Nothing
 
-        Dim nErrNo As Integer = 0
         Dim drv As DataRowView
-        Dim nValIsNew As Boolean
+        Dim lValIsNew As Boolean
 
         nUniqueFoot = 0 '唯一值后缀
         unique_long = UniqueLong() '时间数字
@@ -317,7 +312,7 @@ Public Class forXmAccessQx
 
 
             If drv("UniqueKey") Is System.DBNull.Value Then
-                nValIsNew = True
+                lValIsNew = True
                 nUniqueFoot = nUniqueFoot + 1
                 ' Each insert in this save gets a distinct key. With time number L, the first new
                 ' row uses L+1 and the second uses L+2.
@@ -336,10 +331,10 @@ Public Class forXmAccessQx
                 a_cSqlValuePara(nValueFoot) = "--NO--NO"
                 ' An insert skips the per-field Update diff. Its _m texts are written as '' and
                 ' then set by the parameterised updates that follow.
-                GoTo L0
+                GoTo SetZdfw_m
             End If
 
-            nValIsNew = False
+            lValIsNew = False
             cUniqueKey = drv("uniqueKey").Trim
             Dim cV_Yhfw_m, cV_Zdfw_m, cV_Flfw_m As String
             Dim cValBmc As String
@@ -379,13 +374,13 @@ Public Class forXmAccessQx
                 a_cSqlValuePara(nValueFoot) = "--NO--NO"
             End If
 
-L0:
+SetZdfw_m:
             If nTmpZdfw > 0 Then
                 cV_Zdfw_m = drv("Zdfw_m").Trim
                 ' A new row writes Zdfw_m only when it is non-empty. An existing row writes it
                 ' only when it differs from the loaded value.
-                If nValIsNew AndAlso cV_Zdfw_m = "" Then GoTo Label23
-                If Not nValIsNew AndAlso cV_Zdfw_m = drv.Row("Zdfw_m", DataRowVersion.Original) Then GoTo Label23
+                If lValIsNew AndAlso cV_Zdfw_m = "" Then GoTo SetYhfw_m
+                If Not lValIsNew AndAlso cV_Zdfw_m = drv.Row("Zdfw_m", DataRowVersion.Original) Then GoTo SetYhfw_m
 
                 nValueFoot = nValueFoot + 1
                 ReDim Preserve a_cSqlTexts(nValueFoot), a_cSqlValuePara(nValueFoot)
@@ -393,11 +388,11 @@ L0:
                 a_cSqlValuePara(nValueFoot) = cV_Zdfw_m
             End If
 
-Label23:
+SetYhfw_m:
             If nTmpYhfw > 0 Then
                 cV_Yhfw_m = drv("Yhfw_m").Trim
-                If nValIsNew AndAlso cV_Yhfw_m = "" Then GoTo Label24
-                If Not nValIsNew AndAlso cV_Yhfw_m = drv.Row("Yhfw_m", DataRowVersion.Original) Then GoTo Label24
+                If lValIsNew AndAlso cV_Yhfw_m = "" Then GoTo SetFlfw_m
+                If Not lValIsNew AndAlso cV_Yhfw_m = drv.Row("Yhfw_m", DataRowVersion.Original) Then GoTo SetFlfw_m
 
                 nValueFoot = nValueFoot + 1
                 ReDim Preserve a_cSqlTexts(nValueFoot), a_cSqlValuePara(nValueFoot)
@@ -405,12 +400,12 @@ Label23:
                 a_cSqlValuePara(nValueFoot) = cV_Yhfw_m
             End If
 
-Label24:
+SetFlfw_m:
             If nTmpFlfw > 0 Then
                 cV_Flfw_m = drv("Flfw_m").Trim
                 ' This is the last block for the row, so a skip moves straight to the next row.
-                If nValIsNew AndAlso cV_Flfw_m = "" Then Continue For
-                If Not nValIsNew AndAlso cV_Flfw_m = drv.Row("Flfw_m", DataRowVersion.Original) Then Continue For
+                If lValIsNew AndAlso cV_Flfw_m = "" Then Continue For
+                If Not lValIsNew AndAlso cV_Flfw_m = drv.Row("Flfw_m", DataRowVersion.Original) Then Continue For
 
                 nValueFoot = nValueFoot + 1
                 ReDim Preserve a_cSqlTexts(nValueFoot), a_cSqlValuePara(nValueFoot)
@@ -431,7 +426,7 @@ Label24:
             If forXxkAccessQx.zo_Wj8View.Count > 1 Then z_ChangeOtherXxk(a_cSqlTexts, a_cSqlValuePara, 1)
         End If
 
-        Return nErrNo
+        Return 0
     End Function
 
 
@@ -482,7 +477,7 @@ Label24:
         tmpXmQx = tmpView("XmQx_i")
         ' Setting the combo index fires comXmqx_SelectedIndexChanged. A clamped right is therefore
         ' written back to XmQx_i.
-        Call z_comXmqxInt(tmpView("bmc").Trim, CInt(tmpXmQx))
+        Call z_comXmqxInt(tmpView("bmc").Trim, tmpXmQx)
         ' When bylms is 0, the file grade cannot be chosen and fixed text is shown.
         If tmpView("bylms") = 0 Then
             comWjdj.Visible = False : texWjdj.Visible = True
@@ -617,15 +612,15 @@ Label24:
             ' The list text is rebuilt only when the dialog reports a change. It joins the first
             ' cell of every row with CRLF.
             If forSeleYhfw1.zl_IsChanged Then
-                Dim cSx_zd As String = ""
-                For Each drv1 As DataGridViewRow In forSeleYhfw1.DataGridView3.Rows
-                    If cSx_zd = "" Then
-                        cSx_zd = drv1.Cells(0).Value.trim
+                Dim cYhfw_m As String = ""
+                For Each dgvr As DataGridViewRow In forSeleYhfw1.DataGridView3.Rows
+                    If cYhfw_m = "" Then
+                        cYhfw_m = dgvr.Cells(0).Value.trim
                     Else
-                        cSx_zd = cSx_zd & vbCrLf & drv1.Cells(0).Value.trim
+                        cYhfw_m = cYhfw_m & vbCrLf & dgvr.Cells(0).Value.trim
                     End If
                 Next
-                drv("Yhfw_m") = cSx_zd
+                drv("Yhfw_m") = cYhfw_m
             End If
         End If
     End Sub

@@ -40,7 +40,7 @@ Partial Public Class forXxkAccessQx
         HelpProvider1.SetHelpKeyword(Me, "113")
         modGlobal.shaSysSizeLarge = z_SysSizeLarge()
         zo_DatumBus_0 = claDatumBusi.CreaDatumBus2(zo_Wj8View.Item(0))
-        Text += " - V4.0.7.4"
+        Text += " - V" + modGlob_ver.conReleaseVersion
 
         zo_YhzView = zo_DatumBus_0.GetXxkView("", "YhzCode", "")
         zo_YhTable = zo_DatumBus_0.GetXxkTable("", "YhCode")
@@ -157,9 +157,9 @@ Partial Public Class forXxkAccessQx
     End Sub
     Private Sub z_XmSetVisible1()
         Dim oYhzRowV As DataRowView = Me.BindingContext(zo_YhzView).Current
-        Dim YhRow As DataRow = oYhzRowV.Row
-        If (Not YhRow Is Nothing) AndAlso YhRow("GroupId") IsNot System.DBNull.Value Then
-            Dim cGroupId As String = YhRow("GroupId").Trim
+        Dim YhzRow As DataRow = oYhzRowV.Row
+        If (Not YhzRow Is Nothing) AndAlso YhzRow("GroupId") IsNot System.DBNull.Value Then
+            Dim cGroupId As String = YhzRow("GroupId").Trim
             If but1Add.Enabled Then
                 Dim eUnLimit As Enums.XxkAccessQx
                 eUnLimit = DatumDea_.z_GroupIdToXxkQx(cGroupId)
@@ -382,26 +382,26 @@ Partial Public Class forXxkAccessQx
         End If
     End Sub
     Private Sub but1Previous_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles but1Previous.Click
-        Dim oBindeianEr As BindingManagerBase = Me.BindingContext(zo_YhzView)
-        oBindeianEr.Position -= 1
+        Dim oManag As BindingManagerBase = Me.BindingContext(zo_YhzView)
+        oManag.Position -= 1
     End Sub
 
     Private Sub but1Next_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles but1Next.Click
-        Dim oBindeianEr As BindingManagerBase = Me.BindingContext(zo_YhzView)
-        oBindeianEr.Position += 1
+        Dim oManag As BindingManagerBase = Me.BindingContext(zo_YhzView)
+        oManag.Position += 1
     End Sub
 
     Private Sub but1Add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles but1Add.Click
-        Dim oBindeianEr As BindingManagerBase = Me.BindingContext(zo_YhzView)
-        Dim oYhzRowV As DataGridViewRow
-        oBindeianEr.AddNew()
-        Dim oYhzRowV2 As DataRowView = Me.BindingContext(zo_YhzView).Current
-        Dim YhzRow As DataRow = oYhzRowV2.Row
+        Dim oManag As BindingManagerBase = Me.BindingContext(zo_YhzView)
+        Dim oDgRow As DataGridViewRow
+        oManag.AddNew()
+        Dim oYhzRowV As DataRowView = Me.BindingContext(zo_YhzView).Current
+        Dim YhzRow As DataRow = oYhzRowV.Row
         YhzRow("GroupName") = ""
         YhzRow("GroupNote") = ""
         YhzRow("GroupId") = modUniqueId.UniqueStr
-        oYhzRowV = DataGridView1.CurrentRow
-        oYhzRowV.Selected = True
+        oDgRow = DataGridView1.CurrentRow
+        oDgRow.Selected = True
         Call z_EditMode1(True)
         texYhzId.ReadOnly = False
         texYhzId.Text = YhzRow("GroupId")
@@ -416,8 +416,7 @@ Partial Public Class forXxkAccessQx
         oDialogRe = MessageBox.Show("删除当前行的记录？", "提示",
             MessageBoxButtons.OKCancel)
         If oDialogRe = Windows.Forms.DialogResult.OK Then
-            Dim iGengXin As Integer
-            iGengXin = z_Delete1()
+            z_Delete1()
         End If
     End Sub
 
@@ -465,10 +464,9 @@ Partial Public Class forXxkAccessQx
         Dim YhzRow As DataRow = oYhzRowV.Row
         Dim cYhzMc As String = YhzRow("GroupName").Trim
         Dim cYhzId As String = YhzRow("GroupId").Trim
-        Dim forDialogR As DialogResult
 
         Dim forXm As forXmAccessQx = New forXmAccessQx(labXxkName.Text, cYhzMc, cYhzId)
-        forDialogR = forXm.ShowDialog()
+        forXm.ShowDialog()
 
     End Sub
 
@@ -865,11 +863,11 @@ Partial Public Class forXxkAccessQx
         Dim cMima As String = "", cYhMc As String = ""
         DatumDea_.z_SplitXxkMm(cXxkMm, cYhMc, cMima)
         Dim iCreaTime As Integer = CInt(Val(DatumDea_.z_SplitXxkMm(cXxkMm, 3)))
-        Dim cGrouId_xykz As String = "Unlimited"
+        Dim cGroupId_xykz As String = "Unlimited"
         Dim cGroupId As String = oYhRow("GroupId", DataRowVersion.Original).Trim
-        If cGroupId = cGrouId_xykz Then
+        If cGroupId = cGroupId_xykz Then
             Dim cWhere As String = ""
-            cWhere = "GroupId='" + cGrouId_xykz + "'"
+            cWhere = "GroupId='" + cGroupId_xykz + "'"
             Dim YhRows() As DataRow
             YhRows = zo_YhTable.Select(cWhere)
             If YhRows Is Nothing OrElse YhRows.Length = 0 Then
@@ -964,21 +962,21 @@ Partial Public Class forXxkAccessQx
         Return True
     End Function
     Private Sub but2Previous_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles but2Previous.Click
-        Dim oBindeianEr As BindingManagerBase = Me.BindingContext(zo_YhTbView)
-        oBindeianEr.Position -= 1
+        Dim oManag As BindingManagerBase = Me.BindingContext(zo_YhTbView)
+        oManag.Position -= 1
     End Sub
 
     Private Sub but2Next_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles but2Next.Click
-        Dim oBindeianEr As BindingManagerBase = Me.BindingContext(zo_YhTbView)
-        oBindeianEr.Position += 1
+        Dim oManag As BindingManagerBase = Me.BindingContext(zo_YhTbView)
+        oManag.Position += 1
 
     End Sub
 
     Private Sub but2Add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles but2Add.Click
-        Dim oBindeianEr As BindingManagerBase = Me.BindingContext(zo_YhTbView)
+        Dim oManag As BindingManagerBase = Me.BindingContext(zo_YhTbView)
         Dim oYhRowV As DataRowView
         Dim oDgRow As DataGridViewRow
-        oBindeianEr.AddNew()
+        oManag.AddNew()
         oYhRowV = Me.BindingContext(zo_YhTbView).Current
         oYhRowV("YhName") = ""
         oYhRowV("AccessMm") = ""
@@ -1004,8 +1002,7 @@ Partial Public Class forXxkAccessQx
         oDialogRe = MessageBox.Show("删除当前行的记录？", "提示",
             MessageBoxButtons.OKCancel)
         If oDialogRe = Windows.Forms.DialogResult.OK Then
-            Dim iGengX As Integer
-            iGengX = z_Delete2()
+            z_Delete2()
         End If
 
     End Sub
@@ -1111,13 +1108,10 @@ Partial Public Class forXxkAccessQx
 
         Dim iOth As Integer
         Dim iWi As Integer
-        Dim iMozi As Integer
         iOth = 75
         iWi = butClose.Width
 
-        iMozi = CInt(Math.Round((iWi - iOth) * 100 / iWi, 0) + 100)
-
-        Return iMozi
+        Return CInt(Math.Round((iWi - iOth) * 100 / iWi, 0) + 100)
     End Function
 
     ''' <summary>
