@@ -124,11 +124,9 @@ Public Class forDataConll
         If x_Result = Windows.Forms.DialogResult.OK Then
             Dim cNewName As String = iForm.CjTextBox1.Text.Trim
             Dim cNewPath As String = iForm.CjFolderBrowser1.texDirectory.Text.Trim
-            Dim BoolPathChg As Boolean = False
 
             If za_DataConll(nIndex, 1) <> cNewPath Then
                 za_DataConll(nIndex, 1) = cNewPath
-                BoolPathChg = True
             End If
 
             ' The list is rebuilt only when the name changed. Reselecting nIndex keeps the current
@@ -281,26 +279,26 @@ Public Class forDataConll
         ' call.
         If zn_CurIndex = combSjj.SelectedIndex Then Exit Sub
 
-        Dim mm As Object
-        Dim nIndex As Integer, PathA As String(,) = (New String(0, 1) {})
+        Dim cPassWord As String
+        Dim nIndex As Integer, aDataConll1 As String(,) = (New String(0, 1) {})
         nIndex = combSjj.SelectedIndex
-        PathA(0, 0) = za_DataConll(nIndex, 0)
-        PathA(0, 1) = za_DataConll(nIndex, 1)
-        mm = claPubuni2.GetPassWord(PathA(0, 1))
+        aDataConll1(0, 0) = za_DataConll(nIndex, 0)
+        aDataConll1(0, 1) = za_DataConll(nIndex, 1)
+        cPassWord = claPubuni2.GetPassWord(aDataConll1(0, 1))
 
-        Dim iForm As DialogResult
-        If mm = "" Then
-            iForm = DialogResult.OK
+        Dim x_Result As DialogResult
+        If cPassWord = "" Then
+            x_Result = DialogResult.OK
         Else
-            Dim iForm1 As forStartPW = New forStartPW(0, PathA, 2)
-            iForm = iForm1.ShowDialog
-            mm = iForm1.texMm.Text.Trim
+            Dim iForm As forStartPW = New forStartPW(0, aDataConll1, 2)
+            x_Result = iForm.ShowDialog
+            cPassWord = iForm.texMm.Text.Trim
         End If
 
-        If iForm = DialogResult.OK Then
+        If x_Result = DialogResult.OK Then
             zn_CurIndex = combSjj.SelectedIndex
-            ' mm holds the typed password, so a protected set leaves automatic selection disabled.
-            Me.z_checkEnabled(CStr(mm))
+            ' cPassWord holds the typed password, so a protected set leaves automatic selection disabled.
+            Me.z_checkEnabled(cPassWord)
         Else
             ' After a delete, zn_CurIndex is -1: the selection is cleared and closing is blocked.
             If zn_CurIndex > combSjj.Items.Count - 1 Then

@@ -85,31 +85,26 @@ Public Class forStartPW
 
         End If
         If zn_Flag = 1 Then
-            Dim myChoice As Object = combSjj.SelectedIndex
-            Dim myText As String = za_DataConll(myChoice, 0)
-            Dim myPath As String = za_DataConll(myChoice, 1)
+            Dim nChoice As Integer = combSjj.SelectedIndex
+            Dim cName As String = za_DataConll(nChoice, 0)
+            Dim cPath As String = za_DataConll(nChoice, 1)
 
-            If modDataConll.DTConllExist(myPath) = False Then
+            If modDataConll.DTConllExist(cPath) = False Then
 
-                Dim str001 As String = "数据集名称：" & myText & vbCrLf & "数据集路径：" & myPath & vbCrLf & vbCrLf & _
+                Dim cMess As String = "数据集名称：" & cName & vbCrLf & "数据集路径：" & cPath & vbCrLf & vbCrLf & _
                 "在该路径中没有数据集，是否新建数据集？"
-                Dim ix As Integer
-                ix = MessageBox.Show(str001, "提示", MessageBoxButtons.YesNo)
                 ' Answering No or a failed create keeps the dialog open.
-                If ix <> System.Windows.Forms.DialogResult.Yes Then
+                If MessageBox.Show(cMess, "提示", MessageBoxButtons.YesNo) <> System.Windows.Forms.DialogResult.Yes Then
                     Exit Sub
                 End If
 
-                Dim BuxTure As Boolean
-                BuxTure = modDataConll.CreateDTConll(myPath)
-                If BuxTure = False Then
+                If modDataConll.CreateDTConll(cPath) = False Then
                     Exit Sub
                 End If
             End If
             ' The choice is saved only when it differs from the index passed in.
-            If Me.zn_CurrDataConll <> myChoice Then
-                Dim cs As String = zn_DataConllChoice.ToString
-                modDataConll.SaveDataConll(cs, myChoice, za_DataConll, 1)
+            If Me.zn_CurrDataConll <> nChoice Then
+                modDataConll.SaveDataConll(zn_DataConllChoice.ToString, nChoice, za_DataConll, 1)
             End If
 
         End If
@@ -141,17 +136,17 @@ Public Class forStartPW
         End If
 
 
-        Dim myFor00 As New forDataConll(Me.za_DataConll, Me.zn_DataConllChoice, Me.combSjj.SelectedIndex)
-        myFor00.ShowDialog()
+        Dim iForm As New forDataConll(Me.za_DataConll, Me.zn_DataConllChoice, Me.combSjj.SelectedIndex)
+        iForm.ShowDialog()
         Call modDataConll.FromDataConllFile(zn_DataConllChoice, 0, Me.za_DataConll)
-        Dim myText As Integer = myFor00.combSjj.SelectedIndex
-        If myFor00.za_DataConll(myText, 1) <> dllLihe_cj.modGlobal.shaDataConllPath Then
-            Call modDataConll.CurrDataConllSet(myText, myFor00.za_DataConll)
+        Dim nIndex As Integer = iForm.combSjj.SelectedIndex
+        If iForm.za_DataConll(nIndex, 1) <> dllLihe_cj.modGlobal.shaDataConllPath Then
+            Call modDataConll.CurrDataConllSet(nIndex, iForm.za_DataConll)
         End If
-        myFor00.Dispose()
+        iForm.Dispose()
 
         ' The list is rebuilt at the settings dialog's selection, then the password is reloaded.
-        Call z_CombSjjInt(myText)
+        Call z_CombSjjInt(nIndex)
         Call z_Init()
 
 

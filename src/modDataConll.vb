@@ -42,9 +42,6 @@ Module modDataConll
 
         CurrDataConllSet(nCurrDataConll, arrDataConll)
 
-        If nDataConllChoice <> 1 AndAlso bResult = False Then
-        End If
-
         ' The picker always shows. OK continues even if creation failed, and Cancel stops even if
         ' it succeeded.
         Dim afrm As New forStartPW(nCurrDataConll, arrDataConll, 1)
