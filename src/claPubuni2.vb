@@ -1,6 +1,6 @@
 Public Class claPubuni2
     Public Shared PassWord As String = ""                 '帐套文件的密码口令
-    Public Shared nFlExpand As String = 0               '文件分类是否在初始时候全部展开
+    Public Shared nFlExpand As Integer = 0              '文件分类是否在初始时候全部展开
     Public Shared cMc_Xxk As String = "信息库"            '默认自定义的[系列名称]-----该类型文件一览表窗体改名时候用
     Public Shared cMc_Xm As String = "项目"               '默认自定义的[项目名称]-----该类型文件一览表窗体改名时候用
     Public Shared cMc_Fl As String = "文件分类"           '默认自定义的[文件分类]-----该类型文件一览表窗体改名时候用

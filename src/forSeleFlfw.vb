@@ -20,7 +20,7 @@ Public Class forSeleFlfw
         End If
 
         Dim cWjfl_jh As String = z_GetWjfl_jh(cFlfw_m)
-        Me.FlTreeMult.z_New(dv, CInt(nFlExpand), cWjfl_jh, 1)
+        Me.FlTreeMult.z_New(dv, nFlExpand, cWjfl_jh, 1)
     End Sub
 
     Private Sub forSeleFlfw_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
