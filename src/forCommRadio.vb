@@ -28,14 +28,14 @@ Public Class forCommRadio
         ' Each option takes 22 pixels plus 6 of padding on each side; three options give 78.
         Me.Panel1.Height = nTop + h * nCount + 6   '创建RadioButton
         For i As Integer = 0 To nCount - 1
-            Dim lboNew As New cjRadioButton
-            lboNew.AutoSize = True
-            lboNew.Text = aArr(i)
-            lboNew.Name = "Radio_" + i.ToString
-            lboNew.Left = nLeft
-            lboNew.Top = nTop + i * h
-            Me.Panel1.Controls.Add(lboNew)
-            If i = 0 Then lboNew.Checked = True     '默认选择第一个
+            Dim radNew As New cjRadioButton
+            radNew.AutoSize = True
+            radNew.Text = aArr(i)
+            radNew.Name = "Radio_" + i.ToString
+            radNew.Left = nLeft
+            radNew.Top = nTop + i * h
+            Me.Panel1.Controls.Add(radNew)
+            If i = 0 Then radNew.Checked = True     '默认选择第一个
         Next
     End Sub
 #End Region

@@ -273,14 +273,14 @@ Public Class forXxkSele
 
     Private Sub butConfirm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butConfirm.Click
         Dim drv As DataRowView
-        Dim drvSubset As DataView = z_GetSeleDtView()              '获取已经选中的信息库行
+        Dim oSeleView As DataView = z_GetSeleDtView()              '获取已经选中的信息库行
 
-        If drvSubset Is Nothing OrElse drvSubset.Count <= 0 Then
+        If oSeleView Is Nothing OrElse oSeleView.Count <= 0 Then
             MessageBox.Show("没有选中‘信息库’！。", "提示")
             Exit Sub
         End If
 
-        If drvSubset.Count > 1 Then
+        If oSeleView.Count > 1 Then
             Dim nResult As DialogResult
             nResult = MessageBox.Show("当前选中了多个信息库，是否要统一设置这些信息库？", "提示", MessageBoxButtons.YesNo)
             If nResult <> Windows.Forms.DialogResult.Yes Then Exit Sub
@@ -291,31 +291,31 @@ Public Class forXxkSele
         Dim nDoJg As dllLihe_cj.Enums.XxkAccessQx
         ' Every selected database must grant full access. The first one that does not stops the
         ' loop, and the permission dialog is not opened.
-        For Each drv In drvSubset
+        For Each drv In oSeleView
             oClaDatumBus2 = claDatumBusi.CreaDatumBus2(drv)                   '获取 claDatumBus2 实例
             thisMess = dllLihe_cj.modNoWaitMess.ShowMess("正在连接信息库 ...", Me)     '显示连接信息库的提示
             nDoJg = oClaDatumBus2.GetXxkQx_n()                                  '获取信息库访问权限
             dllLihe_cj.modNoWaitMess.NoShow(thisMess)                             '关闭提示
             If nDoJg <> dllLihe_cj.Enums.XxkAccessQx.QwXxkAccess Then
                 '如果访问权限不是"完全"访问权限
-                Dim myStr As String
-                myStr = "信息库名称：" & drv("xxkmc").ToString().Trim() & vbCrLf
+                Dim cMess As String
+                cMess = "信息库名称：" & drv("xxkmc").ToString().Trim() & vbCrLf
                 ' Results at or below ErrAccess are reported as connection failures; higher ones
                 ' mean access that is not complete.
                 If nDoJg <= dllLihe_cj.Enums.XxkAccessQx.ErrAccess Then
                     '信息库出错
-                    myStr &= "连接信息库失败！" & vbCrLf & "用户名或密码有误，或信息库路径不对，或网络不通。"
+                    cMess &= "连接信息库失败！" & vbCrLf & "用户名或密码有误，或信息库路径不对，或网络不通。"
                 Else
-                    myStr &= "当前用户没有""完全""访问权限，需重新输入具有完全访问权限的用户名和密码！"
+                    cMess &= "当前用户没有""完全""访问权限，需重新输入具有完全访问权限的用户名和密码！"
                 End If
-                MessageBox.Show(myStr, "提示")
+                MessageBox.Show(cMess, "提示")
                 Exit Sub
             End If
         Next
 
         ' This form is hidden while the modal dialog works on the copied rows, then shown again.
         Me.Hide()
-        Dim forRes As New forXxkAccessQx(drvSubset)        '由用户指定访问该信息库的信息库访问人的身份
+        Dim forRes As New forXxkAccessQx(oSeleView)        '由用户指定访问该信息库的信息库访问人的身份
         forRes.ShowDialog()
         forRes.Dispose()
         forRes = Nothing
