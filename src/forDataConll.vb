@@ -177,6 +177,11 @@ Public Class forDataConll
             MessageBox.Show("不能唯一的‘数据集’！", "提示", MessageBoxButtons.OK)
             Exit Sub
         End If
+        Dim nIndex As Integer = combSjj.SelectedIndex
+        If nIndex = -1 Then
+            MessageBox.Show("没有选择‘数据集’！", "提示")
+            Exit Sub
+        End If
 
         Dim aDataConllt As String(,)
         Dim cTextRadio(1) As String
@@ -188,11 +193,6 @@ Public Class forDataConll
         If x_Result <> DialogResult.OK Then Exit Sub
         If iForm.zn_Index < 0 Then Exit Sub
 
-        Dim nIndex As Integer = combSjj.SelectedIndex
-        If nIndex = -1 Then
-            MessageBox.Show("没有选择‘数据集’！", "提示")
-            Exit Sub
-        End If
         Dim cThrowPath As String = za_DataConll(nIndex, 1)
         ' The shared connection is closed first when it points at this folder, so its files are
         ' not held open during deletion.
